@@ -1,0 +1,55 @@
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Pn_Top As Panel
+    Friend WithEvents MenuStrip1 As MenuStrip
+    Friend WithEvents TS_Menu As ToolStripMenuItem
+    Friend WithEvents Pb_Logo As PictureBox
+    Friend WithEvents Pn_Left As Panel
+    Friend WithEvents Btn_Close As Button
+    Friend WithEvents Btn_Min As Button
+    Friend WithEvents Btn_Max As Button
+    Friend WithEvents Pm1_lb_CLSens As Label
+    Friend WithEvents Pb_Com As PictureBox
+    Friend WithEvents Pm1_pb_Right As PictureBox
+    Friend WithEvents Pn_Ret As Panel
+    Friend WithEvents Pb_Ret As PictureBox
+    Friend WithEvents Pb_Left As PictureBox
+    Friend WithEvents Lb_DevInfo As Label
+    Friend WithEvents Pm1_pb_Sep As PictureBox
+    Friend WithEvents Pb_Device As PictureBox
+    Friend WithEvents Lb_Device As Label
+    Friend WithEvents Pn_LLItem As Panel
+    Friend WithEvents Pm1_pb_Print_btn As PictureBox
+    Friend WithEvents Pm1_pb_CSV_btn As PictureBox
+    Friend WithEvents DataGridView2 As DataGridView
+    Friend WithEvents Pb_tx_btn As PictureBox
+    Friend WithEvents TS_Help As ToolStripMenuItem
+    Friend WithEvents Pb_rx_btn As PictureBox
+    Friend WithEvents Pm1_pb_Icon As PictureBox
+    Friend WithEvents Pm1_lb_Title As Label
+    Friend WithEvents Pm1_btn_AL As Button
+    Friend WithEvents PanelManager1 As PR_Series.Controls.PanelManager
+    Friend WithEvents ManagedPanel1 As PR_Series.Controls.ManagedPanel
+    Friend WithEvents ManagedPanel2 As PR_Series.Controls.ManagedPanel
+    Friend WithEvents Pm2_lb_CLSens As Label
+    Friend WithEvents Pm2_pb_Icon As PictureBox
+    Friend WithEvents Pm2_pb_Right As PictureBox
+    Friend WithEvents Pm2_pb_Sep As PictureBox
+    Friend WithEvents Pm2_cmb_T1mode As aldatiaComboBox
+    Friend WithEvents Pm2_lb_Title As Label
+    Friend WithEvents Pm1_lb_ALlb As DisTextBox
+    Friend WithEvents Pm2_pb_T1img As PictureBox
+    Friend WithEvents Pm2_lb_T1mode As DisTextBox
+    Friend WithEvents Pm2_lb_DevName As DisTextBox
+    Friend WithEvents Pm2_cmb_T1cal As aldatiaComboBox
+    Friend WithEvents Pm2_lb_T1la As DisTextBox
+    Friend WithEvents Pm2_lb_T1cal As DisTextBox
+    Friend WithEvents Pm2_lb_T1mg As DisTextBox
+    Friend WithEvents Pm2_tb_DvName As aldatiaTextBox
+    Friend WithEvents Pm2_pn_RList As RoundPanel
+    Friend WithEvents Pm2_pn_RLItem As Panel
+    Friend WithEvents Pm2_lb_T1No As Label
+    Friend WithEvents Pm2_lb_T2No As Label
+    Friend WithEvents Pm2_pb_T2img As PictureBox
+End Class

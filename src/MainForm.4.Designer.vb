@@ -1,0 +1,49 @@
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Pm2_lb_T2la As DisTextBox
+    Friend WithEvents Pm2_lb_T2cal As DisTextBox
+    Friend WithEvents Pm2_tb_T3Und As aldatiaTextBox
+    Friend WithEvents Pm2_btn_T3copy As System.Windows.Forms.Button
+    Friend WithEvents Pm2_lb_T3mg As DisTextBox
+    Friend WithEvents Pm2_cmb_T3cal As aldatiaComboBox
+    Friend WithEvents Pm2_lb_T3mode As DisTextBox
+    Friend WithEvents Pm2_cmb_T3mode As aldatiaComboBox
+    Friend WithEvents Pm2_lb_T3la As DisTextBox
+    Friend WithEvents Pm2_lb_T3cal As DisTextBox
+    Friend WithEvents Pm2_lb_Otimeoff As DisTextBox
+    Friend WithEvents Pm2_btn_T4copy As System.Windows.Forms.Button
+    Friend WithEvents Pm2_btn_T5copy As System.Windows.Forms.Button
+    Friend WithEvents Pm2_cmb_Otank As aldatiaComboBox
+    Friend WithEvents Pm2_lb_Otank As DisTextBox
+    Friend WithEvents Pm2_cmb_Obz As aldatiaComboBox
+    Friend WithEvents ManagedPanel3 As PR_Series.Controls.ManagedPanel
+    Friend WithEvents Pm1_btn_TankA As System.Windows.Forms.CheckBox
+    Friend WithEvents Pm1_btn_Tank1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Pm1_btn_Tank2 As System.Windows.Forms.CheckBox
+    Friend WithEvents Pm1_btn_Tank3 As System.Windows.Forms.CheckBox
+    Friend WithEvents Pm1_btn_Tank4 As System.Windows.Forms.CheckBox
+    Friend WithEvents Pm1_btn_Tank5 As System.Windows.Forms.CheckBox
+    Friend WithEvents Pm1_pn_DGV As RoundPanel
+    Friend WithEvents Pm1_tb_DvName As aldatiaTextBox
+    Friend WithEvents SerialPort1 As System.IO.Ports.SerialPort
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents Tsh_Help As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Tsh_Version As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Tsm_Export As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Tsm_Line1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Tsh_Line1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Tsm_Exit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Tsh_Zenneria As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents Lb_DevStatus As System.Windows.Forms.Label
+    Friend WithEvents Tsm_Print As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Tsm_Config As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Btn_Reload As System.Windows.Forms.Button
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents Pn_LList As RoundPanel
+    Friend WithEvents メニューToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ヘルプToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents Pm1_btn_Err As Button
+    Friend WithEvents Pm1_lb_Errlb As DisTextBox
+End Class
