@@ -460,7 +460,7 @@ Public Class DevicePanel
                 End If
 
                 If EnableDevice IsNot Nothing Then
-                    MainForm.Pn_LLItem.Controls(EnableDevice).DeviceMode = ModeDefault
+                    CType(MainForm.Pn_LLItem.Controls(EnableDevice), DevicePanel).DeviceMode = ModeDefault
                     ModeRefrectA(EnableDevice)
                 End If
                 If EnableDevice IsNot sender.name Then
@@ -570,7 +570,7 @@ Public Class DevicePanel
             Else
                 ' On pages other than ManagedPanel1, a click only moves the selection highlight.
                 If EnableDevice IsNot Nothing Then
-                    MainForm.Pn_LLItem.Controls(EnableDevice).DeviceMode = ModeDefault
+                    CType(MainForm.Pn_LLItem.Controls(EnableDevice), DevicePanel).DeviceMode = ModeDefault
                     ModeRefrectA(EnableDevice)
                 End If
                 EnableDevice = Me.Name
@@ -592,7 +592,7 @@ Public Class DevicePanel
             ' according to ExportType.
             If vc = True Then
                 .Pm1_pb_Print_btn.Image = My.Resources.btn_Print
-                If AldatiaFSSystem.ExportType = ExpMode.Xlsx Then
+                If AldatiaFSSystem.ExportType = EXP_XML Then
                     .Pm1_pb_CSV_btn.Image = My.Resources.btn_xlsx
                 Else
                     .Pm1_pb_CSV_btn.Image = My.Resources.btn_csv
@@ -772,7 +772,7 @@ Public Class DevicePanel
                 ' The previously selected panel is reset to the default look before this panel
                 ' takes over EnableDevice.
                 If Not IsNothing(EnableDevice) Then
-                    MainForm.Pn_LLItem.Controls(EnableDevice).DeviceMode = ModeDefault
+                    CType(MainForm.Pn_LLItem.Controls(EnableDevice), DevicePanel).DeviceMode = ModeDefault
                     ModeRefrectA(EnableDevice)
                 End If
                 ' This snapshot is taken after the settings are loaded. It is what the close path

@@ -3,7 +3,6 @@ Imports System.Threading
 Imports System.IO.Ports
 Imports zenneria
 Imports System.Drawing
-Imports DocumentFormat.OpenXml.Office2010.Excel
 
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form

@@ -550,3 +550,95 @@ End Class
         End Sub
 
     End Structure
+
+    ''' <summary>Dev 設定定義セット</summary>
+    ''' <remarks>モニタ本体の設定値が格納(.configファイル)</remarks>
+    <Serializable()>
+    Structure DEVICE_CONFIG
+        Public FTDINo As String 'シリアルNo.
+        Public MFGNo As String 'MFG番号
+        Public DevName As String 'モニタ管理名
+        Public FWVersion As String 'ファームウェアバージョン
+        Public Language As Integer '言語(0:日本語,1:英語)
+        Public TankCfg() As TANK_CONFIG 'spot設定(0～4)
+        Public cTank As Integer '使用spot数
+        Public TimeSync As Boolean 'PC時刻同期
+        Public Buzzer As Integer 'ブザー
+        Public AutoPowerOff As Integer '自動電源OFF時間
+        Public BLTime As Integer 'バックライト消灯時間
+        Public LastUpdate As Date 'Last更新日
+        Public ModeCfg() As MODE_CONFIG '測定モード設定(0～9)
+    End Structure
+
+    ''' <summary>spot設定定義セット</summary>
+    <Serializable()>
+    Structure TANK_CONFIG
+        Public mMode As Integer '測定モード
+        Public cMode As Integer '校正モード
+        Public LowAlerm As Decimal '下限警報値
+    End Structure
+
+    ''' <summary>測定モード定義セット</summary>
+    <Serializable()>
+    Structure MODE_CONFIG
+        Public ModeNameJP As String
+        Public ModeNameEN As String
+        Public ModeHide As Boolean 'モード有効
+        Public ModeDP As Integer '小数点桁数
+        Public ModeMin As Decimal '測定下限
+        Public modeMax As Decimal '測定上限
+    End Structure
+
+    ''' <summary>システム設定定義セット</summary>
+    ''' <remarks>PR-v.systemファイルの13項目が格納</remarks>
+    Structure FS_SYSTEM
+        Public CurrentDir As String
+        Public SystemDir As String
+        Public ExportType As Integer '1:XLSX, 2:CSV
+        Public ExportDir As String
+        Public PrinterName As String
+        Public PrintSize As String
+        Public PrintLand As Boolean
+        Public FirstDate As Date
+        Public LastDate As Date
+        Public LastLocation As Point
+        Public LastWindowSize As Size
+        Public LastDisplay As String
+        Public LastWindowMode As Integer
+    End Structure
+
+    ''' <summary>spot設定コントロール変更フラグ</summary>
+    Structure CONTROL_FLAG
+        Public mode As Boolean
+        Public mode_k As Boolean
+        Public cal As Boolean
+        Public cal_k As Boolean
+        Public aleam As Boolean
+    End Structure
+
+    ''' <summary>オプション設定コントロール変更フラグ</summary>
+    Structure OPTION_FLAG
+        Public cmb As Boolean
+        Public tb As Boolean
+    End Structure
+
+    ''' <summary>エクスポート先定義セット</summary>
+    Structure EXPORT_PROPERTY
+        Public Directory As String
+        Public FileName As String
+        Public ExpType As Integer '1:XLSX, 2:CSV
+        Public StartRow As Integer
+        Public EndRow As Integer
+    End Structure
+
+    ''' <summary>ログ1行定義セット</summary>
+    ''' <remarks>Structureには1つ以上のメンバが必要</remarks>
+    Structure LOG_LINE
+        Public Line As String
+    End Structure
+
+    ''' <summary>接続モニタポート定義セット</summary>
+    Structure CONNECT_DEVICE_PORT
+        Public MFGNo As String
+        Public PortName As String
+    End Structure

@@ -196,7 +196,7 @@ Partial Public Class MainForm
     End Sub
 
     Sub ColorSet()
-        zenneria.Zenneria_Color.SetAldatiaColor(Color.FromArgb(&HFFEBF6FC), Color.FromArgb(&HFF00B9FF), Color.FromArgb(&HFF0072CA))
+        zenneria.Zenneria_Color.SetIwkColor(Color.FromArgb(&HFFEBF6FC), Color.FromArgb(&HFF00B9FF), Color.FromArgb(&HFF0072CA))
     End Sub
 
     Private Sub MainForm_ResizeBegin(sender As Object, e As EventArgs) Handles Me.ResizeBegin

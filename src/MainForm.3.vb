@@ -4,7 +4,6 @@ Imports System.Math
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
-    Public Const WM_ACTIVATEAPP As Integer = &H1C
 #Region "ManagedPanel2"
     ''' <summary>
     ''' ManagedPanel2)-[ResizeMP2]----------------------------------------------->

@@ -373,7 +373,7 @@ Partial Public Class MainForm
                             cb.ForeColor = copyprop(0).ForeColor
                             cb.BackColor = copyprop(0).BackColor
                             cb.Font = copyprop(0).Font
-                            If Language = Zenneria_Language.JP Then
+                            If Language = LANG_JP Then
                                 ' The mode text comes from ModeCfg at the tank's mMode index, in
                                 ' Japanese or English depending on Language.
                                 cb.Text = Dev_Cfg.ModeCfg(Dev_Cfg.TankCfg(i - 1).mMode).ModeNameJP
@@ -395,7 +395,7 @@ Partial Public Class MainForm
                                 p.Controls.Add(cb)
                             End While
                         Else
-                            If Language = Zenneria_Language.JP Then
+                            If Language = LANG_JP Then
                                 CType(obj(1), iwkTextBox).Text = Dev_Cfg.ModeCfg(Dev_Cfg.TankCfg(i - 1).mMode).ModeNameJP
                             Else
                                 CType(obj(1), iwkTextBox).Text = Dev_Cfg.ModeCfg(Dev_Cfg.TankCfg(i - 1).mMode).ModeNameEN

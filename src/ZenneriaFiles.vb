@@ -83,7 +83,7 @@ Module ZenneriaFiles
             For lp As Integer = 0 To lines.Length - 1
                 ss = Split(lines(lp), ",")
 
-                With IwkFSSystem
+                With AldatiaFSSystem
                     Select Case lp
                         ' The stored directory is not used; the live working directory replaces
                         ' it.
@@ -91,9 +91,9 @@ Module ZenneriaFiles
                         Case 1 : .SystemDir = ss(1)
                         Case 2
                             If ss(1) = "XLSX" Then
-                                .ExportType = E_EXPORT_TYPE.T_XLSX
+                                .ExportType = EXP_XML
                             Else
-                                .ExportType = E_EXPORT_TYPE.T_CSV
+                                .ExportType = EXP_CSV
                             End If
                         Case 3 : .ExportDir = (ss(1))
                         Case 4 : .PrinterName = ss(1)
@@ -379,12 +379,12 @@ Module ZenneriaFiles
         Dim sw As New System.IO.StreamWriter(strFullName, False, DefEncode)
 
         Try
-            With IwkFSSystem
+            With AldatiaFSSystem
                 sw.WriteLine("CurrentDir        ," & .CurrentDir)
                 ' SystemDir is always written as "\SYSTEM" and LastDate as the current time, not
-                ' the values held in IwkFSSystem.
+                ' the values held in AldatiaFSSystem.
                 sw.WriteLine("SystemDir         ,\SYSTEM")
-                If .ExportType = E_EXPORT_TYPE.T_XLSX Then
+                If .ExportType = EXP_XML Then
                     sw.WriteLine("ExportType        ,XLSX")
                 Else
                     sw.WriteLine("ExportType        ,CSV")
@@ -1025,10 +1025,10 @@ Module ZenneriaFiles
     Public Sub CreateSystem()
         Dim pd As New PrintDocument
 
-        With IwkFSSystem
+        With AldatiaFSSystem
             .CurrentDir = Environment.CurrentDirectory
             .SystemDir = "\SYSTEM"
-            .ExportType = E_EXPORT_TYPE.T_XLSX
+            .ExportType = EXP_XML
             .ExportDir = .CurrentDir
             .PrinterName = pd.PrinterSettings.PrinterName
             .PrintSize = "A4"
@@ -1051,7 +1051,7 @@ Module ZenneriaFiles
         ' Try, so when it is called from ReadSystem's Catch its exceptions reach
         ' InitializeApplication's handler.
         Dim sw As New System.IO.StreamWriter(New System.IO.FileStream(fn, System.IO.FileMode.CreateNew))
-        With IwkFSSystem
+        With AldatiaFSSystem
             sw.WriteLine("CurrentDir        ," & .CurrentDir)
             sw.WriteLine("SystemDir         ," & .SystemDir)
             sw.WriteLine("ExportType        ," & "XLSX")
