@@ -525,6 +525,7 @@ Partial Public Class MainForm
                     WaitForm.Refresh()
                 Loop
             End With
+            InvokeGetParam()
 
         Catch ex As Exception
             MsgBox(ex.Message)

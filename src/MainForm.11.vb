@@ -624,8 +624,8 @@ NextMO:
                                 zenneria.Dev_Cfg.LastUpdate = zenneria.Dev_Info(devPos).dv_date
 
                                 '設定ファイル書き込み
-                                If WriteDevices() = -1 Then Throw New System.Exception("FileWriteErr")
                                 If WriteConfig() = -1 Then Throw New System.Exception("FileWriteErr")
+                                If WriteDevices() = -1 Then Throw New System.Exception("FileWriteErr")
 
                                 'ＣＳＶ読込PRモード表示名ハッシュ展開
                                 Call MMNameTableSet()

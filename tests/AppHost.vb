@@ -5,14 +5,14 @@ Imports System.Threading
 ''' Starts the program the way its own Main does, on a UI thread of its own, in a new working
 ''' directory, and waits until the start-up device scan has ended.
 ''' </summary>
-Public Class AppHost
+Partial Public Class AppHost
     Implements IDisposable
 
     Public ReadOnly Dir As String
     Public Form As MainForm
     Private ReadOnly UiThread As Thread
 
-    Public Sub New(Optional workDir As String = Nothing)
+    Public Sub New(Optional workDir As String = Nothing, Optional idle As Boolean = True)
         Dir = If(workDir, NewDir())
         Environment.CurrentDirectory = Dir
         UiThread = New Thread(Sub() GetType(MainForm).Assembly.EntryPoint.Invoke(Nothing, {New String() {}}))
@@ -20,7 +20,7 @@ Public Class AppHost
         UiThread.Start()
         Form = WaitFor(Function() Application.OpenForms.OfType(Of MainForm).FirstOrDefault(), 30)
         WaitFor(Function() Form.Visible And Application.OpenForms.OfType(Of SplashForm).Count = 0, 30)
-        WaitIdle()
+        If idle Then WaitIdle()
     End Sub
 
     Public Shared Function NewDir() As String
@@ -58,4 +58,13 @@ Public Class AppHost
         If UiThread.IsAlive Then Form.BeginInvoke(Sub() Form.Close())
         UiThread.Join(30000)
     End Sub
+End Class
+
+Partial Class AppHost
+    ''' <summary>Waits for a shown form of type T, then runs the action on that form's thread.</summary>
+    Public Shared Function Answer(Of T As Form)(act As Action(Of T), Optional seconds As Integer = 30) As T
+        Dim f As T = WaitFor(Function() Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible), seconds)
+        f.Invoke(Sub() act(f))
+        Return f
+    End Function
 End Class

@@ -8,10 +8,27 @@ Public Module Fresh
             .ApplicationBase = AppDomain.CurrentDomain.BaseDirectory,
             .ConfigurationFile = AppDomain.CurrentDomain.SetupInformation.ConfigurationFile}
         Dim domain = AppDomain.CreateDomain("app", Nothing, setup)
+        Dim failure As String
         Try
-            domain.DoCallBack(body)
+            Dim runner = CType(domain.CreateInstanceAndUnwrap(GetType(Runner).Assembly.FullName, GetType(Runner).FullName), Runner)
+            failure = runner.Run(body)
         Finally
             AppDomain.Unload(domain)
         End Try
+        If failure IsNot Nothing Then Throw New Xunit.Sdk.XunitException(failure)
     End Sub
+
+    ''' <summary>Runs the body inside the domain and hands back its failure as text.</summary>
+    Public Class Runner
+        Inherits MarshalByRefObject
+
+        Public Function Run(body As CrossAppDomainDelegate) As String
+            Try
+                body()
+                Return Nothing
+            Catch ex As Exception
+                Return ex.ToString()
+            End Try
+        End Function
+    End Class
 End Module

@@ -151,7 +151,7 @@ Module Program
             Params(m * 100) = 1          ' mode enabled
             Params(m * 100 + 31) = 2     ' decimal places
             Params(m * 100 + 3) = 0      ' lower limit x100
-            Params(m * 100 + 4) = 100000 ' upper limit x100
+            Params(m * 100 + 4) = 20000 ' upper limit x100 (200.00)
         Next
 
         Dim now = Clock()
