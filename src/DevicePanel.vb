@@ -388,8 +388,8 @@ Public Class DevicePanel
             DevNameProcess = True
             If Me.Name = OpenSetting Then
                 Dim SetResult As Integer = CheckConfig()
+                ItemNo = Array.IndexOf(Dev_Info, OpenDevMFG)
                 If SetResult = 0 Then
-                    ItemNo = Array.IndexOf(Dev_Info, OpenDevMFG)
                     If ConnectedEnable Then
                         Dim CurP As Point = Cursor.Position
                         Dim SetRes As Integer = MainForm.OkNoFormOpen(CurP, "設定が変更されています。" & Chr(13) + Chr(10) &
@@ -787,8 +787,8 @@ Public Class DevicePanel
                 DevNameProcess = True
                 If Me.Name = OpenSetting Then
                     Dim SetResult As Integer = CheckConfig()
+                    ItemNo = Array.IndexOf(Dev_Info, OpenDevMFG)
                     If SetResult = 0 Then
-                        ItemNo = Array.IndexOf(Dev_Info, OpenDevMFG)
                         If ConnectedEnable Then
                             Dim CurP As Point = Cursor.Position
                             Dim SetRes As Integer = MainForm.OkNoFormOpen(CurP, "設定が変更されています。" & Chr(13) + Chr(10) &

@@ -316,7 +316,7 @@ Partial Public Class MainForm
 
         Pb_rx_btn.Image = My.Resources.btn_rx_push
         ' When exactly one monitor is connected, it is chosen without asking.
-        If zenneriaSerial.ConnectMFG.Length = 1 Then
+        If IsNothing(zenneriaSerial.ConnectMFG) = False AndAlso zenneriaSerial.ConnectMFG.Length = 1 Then
             zenneria.OpenDevMFG = zenneriaSerial.ConnectMFG(0).PR_MFG
         End If
         zenneria.MonitorStatus = "データメモリ受信中・・・"

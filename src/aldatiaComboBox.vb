@@ -11,6 +11,20 @@ Public Class aldatiaComboBox
         MyBase.OnResize(e)
 
     End Sub
+    ''' <summary>
+    ''' The option tables hold their Index values as text while the callers set numbers. .NET finds
+    ''' the item through the column's type; Mono compares with Equals, so the value is handed on as
+    ''' text.
+    ''' </summary>
+    Public Shadows Property SelectedValue As Object
+        Get
+            Return MyBase.SelectedValue
+        End Get
+        Set(value As Object)
+            MyBase.SelectedValue = If(IsNothing(value), value, CStr(value))
+        End Set
+    End Property
+
     Public Sub New()
         MyBase.New()
 

@@ -33,6 +33,16 @@ Partial Public Class AppHost
     Public Sub WaitIdle()
         Thread.Sleep(300)
         WaitFor(Function() zenneria.StandByOk = 1 And Not zenneria.WMI_Threading, 60)
+        Settle()
+    End Sub
+
+    ''' <summary>
+    ''' Waits until the device icon's flash timer has ended at its next tick, as a user's pause
+    ''' would; a new flash started before then leaves the old timer ticking.
+    ''' </summary>
+    Public Sub Settle()
+        WaitFor(Function() Not Form.FLTmFlag, 60)
+        Thread.Sleep(2100)
     End Sub
 
     ''' <summary>Runs the action on the UI thread.</summary>
@@ -55,6 +65,7 @@ Partial Public Class AppHost
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        Settle()
         If UiThread.IsAlive Then Form.BeginInvoke(Sub() Form.Close())
         UiThread.Join(30000)
     End Sub
@@ -64,7 +75,53 @@ Partial Class AppHost
     ''' <summary>Waits for a shown form of type T, then runs the action on that form's thread.</summary>
     Public Shared Function Answer(Of T As Form)(act As Action(Of T), Optional seconds As Integer = 30) As T
         Dim f As T = WaitFor(Function() Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible), seconds)
-        f.Invoke(Sub() act(f))
+        f.BeginInvoke(Sub() act(f)).AsyncWaitHandle.WaitOne(2000)
         Return f
+    End Function
+End Class
+
+Partial Class AppHost
+    ''' <summary>Raises a control's event through its own OnXxx method, as a user's action does (UI thread only).</summary>
+    Public Shared Sub Raise(ctrl As Control, onMethod As String, Optional args As EventArgs = Nothing)
+        If args Is Nothing Then args = New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)
+        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+        Dim m = ctrl.GetType().GetMethod(onMethod, flags, Nothing, {args.GetType()}, Nothing)
+        If m Is Nothing Then m = ctrl.GetType().GetMethod(onMethod, flags)
+        m.Invoke(ctrl, {args})
+    End Sub
+
+    ''' <summary>
+    ''' Runs a user's action on the UI thread without waiting for the dialogs it opens; returns
+    ''' when it has ended or after two seconds.
+    ''' </summary>
+    Public Sub Act(action As Action)
+        Form.BeginInvoke(action).AsyncWaitHandle.WaitOne(2000)
+    End Sub
+
+    Public Sub Fire(ctrl As Control, onMethod As String, Optional args As EventArgs = Nothing)
+        Act(Sub() Raise(ctrl, onMethod, args))
+    End Sub
+
+    ''' <summary>Waits for the program's notice window, confirms it and returns its message.</summary>
+    Public Shared Function Attention(Optional seconds As Integer = 30) As String
+        Return Answer(Of AttentionForm)(Sub(f) f.btn_Yes.PerformClick(), seconds).Message
+    End Function
+
+    ''' <summary>Waits until the program's wait window has closed.</summary>
+    Public Sub WaitDone(Optional seconds As Integer = 60)
+        Threading.Thread.Sleep(200)
+        WaitFor(Function() Not Application.OpenForms.OfType(Of WaitForm).Any(Function(f) f.Visible), seconds)
+        Settle()
+    End Sub
+
+    ''' <summary>Starts the program with a new monitor stand-in attached and registers it.</summary>
+    Public Shared Function WithMonitor(ByRef mon As Monitor) As AppHost
+        Dim dir = Environment.CurrentDirectory
+        mon = New Monitor(dir)
+        Dim app As New AppHost(dir, idle:=False)
+        Attention()
+        app.WaitIdle()
+        app.WaitDone()
+        Return app
     End Function
 End Class

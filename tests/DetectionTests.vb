@@ -10,11 +10,8 @@ Public Class DetectionTests
 
     Shared Sub RegisterAndUnplug()
         Dim dir = Environment.CurrentDirectory
-        Dim mon As New Monitor(dir)
-        Using app As New AppHost(dir, idle:=False)
-            AppHost.Answer(Of AttentionForm)(Sub(f) f.btn_Yes.PerformClick())
-            app.WaitIdle()
-            AppHost.WaitFor(Function() Not Application.OpenForms.OfType(Of WaitForm).Any(Function(f) f.Visible), 10)
+        Dim mon As Monitor = Nothing
+        Using app = AppHost.WithMonitor(mon)
             Dim config = File.ReadAllLines(Path.Combine(dir, "SYSTEM", Monitor.MFG & ".config"))
             Assert.Equal("FirmwareVer.    ,""Ver 1.01""", config(3))
             Assert.Equal("SerialNo.       ,""" & Monitor.Serial & """", config(0))

@@ -13,7 +13,10 @@ Public Module Fresh
             Dim runner = CType(domain.CreateInstanceAndUnwrap(GetType(Runner).Assembly.FullName, GetType(Runner).FullName), Runner)
             failure = runner.Run(body)
         Finally
-            AppDomain.Unload(domain)
+            ' A program left in a dialog by a failed test cannot be unloaded; it is left behind.
+            Dim unload As New Threading.Thread(Sub() AppDomain.Unload(domain)) With {.IsBackground = True}
+            unload.Start()
+            unload.Join(60000)
         End Try
         If failure IsNot Nothing Then Throw New Xunit.Sdk.XunitException(failure)
     End Sub

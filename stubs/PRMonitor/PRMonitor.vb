@@ -7,6 +7,8 @@
 ' It prints "ready COM7 -> /dev/pts/N" once listening. Lines on its standard input:
 '   rec   adds one new measurement to every spot (prints "recorded")
 '   quit  (or end of input) removes ./COMn and the plugged entry, then exits.
+'   any other line is answered like a serial command; the reply is printed after "> ".
+' Every command that arrives on the serial line is printed after "< ".
 ' SIGTERM, SIGINT and SIGHUP clean up the same way.
 Imports System.Collections.Generic
 Imports System.Globalization
@@ -104,6 +106,10 @@ Module Program
                     Next
                 End SyncLock
                 Console.WriteLine("recorded")
+            ElseIf line.Trim() <> "" Then
+                SyncLock Gate
+                    Console.WriteLine("> " & Answer(line.Trim()).TrimEnd().Replace(vbCrLf, " | "))
+                End SyncLock
             End If
         Loop
         Quit()
@@ -150,7 +156,7 @@ Module Program
         For m = 1 To 10
             Params(m * 100) = 1          ' mode enabled
             Params(m * 100 + 31) = 2     ' decimal places
-            Params(m * 100 + 3) = 0      ' lower limit x100
+            Params(m * 100 + 3) = 10     ' lower limit x100 (0.10)
             Params(m * 100 + 4) = 20000 ' upper limit x100 (200.00)
         Next
 
@@ -203,8 +209,10 @@ Module Program
                 If buf(i) = 13 OrElse buf(i) = 10 Then
                     If line.Count > 0 Then
                         Dim reply As String
+                        Dim cmd = Sjis.GetString(line.ToArray()).Trim()
+                        Console.WriteLine("< " & cmd)
                         SyncLock Gate
-                            reply = Answer(Sjis.GetString(line.ToArray()).Trim())
+                            reply = Answer(cmd)
                         End SyncLock
                         Dim bytes = Sjis.GetBytes(reply)
                         Dim done = 0
