@@ -104,11 +104,10 @@ Partial Public Class MainForm
 
             If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
                 frfile = SaveFileDialog1.FileName
-                ' InStrRev is 1-based, so pos-1 characters give the folder without its trailing
-                ' backslash. For "C:\data\a.csv", pos 8 gives "C:\data".
-                AldatiaFSSystem.ExportDir = frfile.Substring(0, InStrRev(frfile, "\") - 1)
-                ' Substring(8, 13-8) gives "a.csv".
-                frfile = frfile.Substring(InStrRev(frfile, "\"), frfile.Length - InStrRev(frfile, "\"))
+                ' Folder and name are split by the platform's separator: "C:\data\a.csv" gives
+                ' "C:\data" and "a.csv".
+                AldatiaFSSystem.ExportDir = IO.Path.GetDirectoryName(frfile)
+                frfile = IO.Path.GetFileName(frfile)
                 ' With no dot, InStrRev is 0 and the whole name is taken. That falls to Case Else
                 ' below.
                 extFile = frfile.Substring(InStrRev(frfile, "."), frfile.Length - InStrRev(frfile, "."))

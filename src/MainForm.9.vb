@@ -264,9 +264,9 @@ Partial Public Class MainForm
             s = CType(sender, TextBox).Text
             index = Array.IndexOf(Dev_Info, OpenDevMFG)
             If s <> Dev_Info(index).dv_name Then
-                ' 4 means the user declined, so the edit is undone and focus kept.
+                ' 4 means the user declined, so the stored name is put back and focus kept.
                 If DeviceNameChange(sender) = 4 Then
-                    CType(sender, TextBox).Undo()
+                    CType(sender, TextBox).Text = Dev_Info(index).dv_name
                     e.Cancel = True
                 End If
             End If
@@ -285,7 +285,7 @@ Partial Public Class MainForm
             index = Array.IndexOf(Dev_Info, OpenDevMFG)
             If s <> Dev_Info(index).dv_name Then
                 If DeviceNameChange(sender) = 4 Then
-                    CType(sender, TextBox).Undo()
+                    CType(sender, TextBox).Text = Dev_Info(index).dv_name
                     e.Cancel = True
                 End If
             End If
@@ -462,17 +462,17 @@ Partial Public Class MainForm
     Private Sub Pm1_lb_DevName_KeyDown(sender As Object, e As KeyEventArgs) Handles Pm1_tb_DvName.KeyDown
         FLAG_Pm1_tb_DvName = True
 
-        ' Escape undoes only the last edit. The flag stays set, so Validating still compares
-        ' against the stored name.
+        ' Escape puts the stored name back (Mono's Undo does not restore a replaced selection).
+        ' The flag stays set, so Validating still compares against the stored name.
         If e.KeyData = Keys.Escape Then
-            Pm1_tb_DvName.Undo()
+            Pm1_tb_DvName.Text = Dev_Info(Array.IndexOf(Dev_Info, OpenDevMFG)).dv_name
         End If
     End Sub
     Private Sub Pm2_lb_DevName_KeyDown(sender As Object, e As KeyEventArgs) Handles Pm2_tb_DvName.KeyDown
         FLAG_Pm2_tb_DvName = True
 
         If e.KeyData = Keys.Escape Then
-            Pm2_tb_DvName.Undo()
+            Pm2_tb_DvName.Text = Dev_Info(Array.IndexOf(Dev_Info, OpenDevMFG)).dv_name
         End If
     End Sub
     ''' <summary>
@@ -500,8 +500,14 @@ Partial Public Class MainForm
     '----------------------------------------
     Private Sub PrintPreviewDialog1_Load(sender As Object, e As EventArgs) Handles PrintPreviewDialog1.Load
         ' This relies on the preview dialog's child order, with control 1 being its tool strip.
-        ' MouseDown on item 0 marks the next job as a real print (PPrePrint = 1).
-        AddHandler CType(PrintPreviewDialog1.Controls.Item(1), ToolStrip).Items(0).MouseDown, AddressOf PPrintClick
+        ' MouseDown on item 0 marks the next job as a real print (PPrePrint = 1). Mono's dialog
+        ' has a ToolBar as control 0 instead, whose print button (button 0) is handled below.
+        If TypeOf PrintPreviewDialog1.Controls.Item(1) Is ToolStrip Then
+            AddHandler CType(PrintPreviewDialog1.Controls.Item(1), ToolStrip).Items(0).MouseDown, AddressOf PPrintClick
+        Else
+            RemoveHandler CType(PrintPreviewDialog1.Controls.Item(0), ToolBar).ButtonClick, AddressOf PPrintBarClick
+            AddHandler CType(PrintPreviewDialog1.Controls.Item(0), ToolBar).ButtonClick, AddressOf PPrintBarClick
+        End If
         AddHandler PrintPreviewDialog1.MouseWheel, AddressOf PPrintWheel
         ' Each time the dialog opens, paging starts from the first page.
         CurrentPage = 0
@@ -510,6 +516,15 @@ Partial Public Class MainForm
     End Sub
     Private Sub PPrintClick(sender As Object, e As EventArgs)
         PPrePrint = 1
+    End Sub
+    Private Sub PPrintBarClick(sender As Object, e As ToolBarButtonClickEventArgs)
+        ' Mono's print button prints nothing itself, so the real print starts here, with the
+        ' printer's controller in place of the preview's that Mono leaves on the document.
+        If e.Button Is CType(sender, ToolBar).Buttons(0) Then
+            PPrePrint = 1
+            PrintDocument1.PrintController = New StandardPrintController
+            PrintDocument1.Print()
+        End If
     End Sub
     Private Sub PPrintWheel(sender As Object, e As MouseEventArgs)
         Dim ChgPageParam As Integer

@@ -58,10 +58,6 @@ Partial Class MainForm
     Public Event ReList As ReListEventHandler
     Public Event GetParam_End As GetParam_EndEventHandler
     Private CurrentPage As Integer
-    ''' <summary>
-    ''' The Stopwatch is Nothing until it is created. Calling Start, Stop or Elapsed on the field
-    ''' before then throws.
-    ''' </summary>
-    Private TaskTimer As System.Diagnostics.Stopwatch
+    Private TaskTimer As New System.Diagnostics.Stopwatch
 
 End Class

@@ -81,13 +81,13 @@ Partial Class AppHost
 End Class
 
 Partial Class AppHost
-    ''' <summary>Raises a control's event through its own OnXxx method, as a user's action does (UI thread only).</summary>
-    Public Shared Sub Raise(ctrl As Control, onMethod As String, Optional args As EventArgs = Nothing)
-        If args Is Nothing Then args = New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)
+    ''' <summary>Calls a control's own OnXxx (or key) method, as a user's action does (UI thread only).</summary>
+    Public Shared Sub Raise(c As Object, method As String, Optional arg As Object = Nothing)
+        If arg Is Nothing Then arg = New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)
         Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
-        Dim m = ctrl.GetType().GetMethod(onMethod, flags, Nothing, {args.GetType()}, Nothing)
-        If m Is Nothing Then m = ctrl.GetType().GetMethod(onMethod, flags)
-        m.Invoke(ctrl, {args})
+        Dim m = c.GetType().GetMethod(method, flags, Nothing, {arg.GetType()}, Nothing)
+        If m Is Nothing Then m = c.GetType().GetMethod(method, flags)
+        m.Invoke(c, {arg})
     End Sub
 
     ''' <summary>
@@ -124,4 +124,48 @@ Partial Class AppHost
         app.WaitDone()
         Return app
     End Function
+End Class
+
+Partial Class AppHost
+    Private Shared LogTemplate As String
+
+    ''' <summary>Clicks the (only) monitor in the device list.</summary>
+    Public Sub SelectMonitor()
+        Form.BeginInvoke(Sub() Raise(Form.Pn_LLItem.Controls.OfType(Of DevicePanel).Single(), "OnClick", EventArgs.Empty))
+    End Sub
+
+    ''' <summary>
+    ''' Makes the working directory a new one holding a registered monitor and its stored log: a copy
+    ''' of SYSTEM/ from one run of the program that registered the monitor stand-in and received its
+    ''' log (made on first use). The monitor is not plugged in.
+    ''' </summary>
+    Public Shared Function WithLog() As String
+        If LogTemplate Is Nothing Then
+            Environment.CurrentDirectory = NewDir()
+            Fresh.Run(AddressOf RegisterAndReceive)
+            LogTemplate = Environment.CurrentDirectory
+        End If
+        Dim d = NewDir()
+        Directory.CreateDirectory(Path.Combine(d, "SYSTEM"))
+        For Each f In Directory.GetFiles(Path.Combine(LogTemplate, "SYSTEM"))
+            File.Copy(f, Path.Combine(d, "SYSTEM", Path.GetFileName(f)))
+        Next
+        Environment.CurrentDirectory = d
+        Return d
+    End Function
+
+    Private Shared Sub RegisterAndReceive()
+        Dim dir = Environment.CurrentDirectory
+        Using mon As New Monitor(dir), app As New AppHost(dir, idle:=False)
+            Answer(Of AttentionForm)(Sub(f) f.btn_Yes.PerformClick())
+            app.WaitIdle()
+            WaitFor(Function() Not Application.OpenForms.OfType(Of WaitForm).Any(Function(f) f.Visible), 10)
+            ' The connection flash stops a tick after the scan; receiving earlier leaves it running.
+            Thread.Sleep(2500)
+            app.Ui(Sub() Raise(app.Form.Pb_rx_btn, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)))
+            WaitFor(Function() File.Exists(Path.Combine(dir, "SYSTEM", Monitor.MFG & ".memory")), 30)
+            WaitFor(Function() Not Application.OpenForms.OfType(Of WaitForm).Any(Function(f) f.Visible), 10)
+            Thread.Sleep(2500)
+        End Using
+    End Sub
 End Class
