@@ -245,8 +245,10 @@ Partial Public Class MainForm
         Select Case FlashEnable
 
             Case ti
-                ' The flag stops a second timer from starting while one is already flashing.
+                ' The flag stops a second timer from starting while one is already flashing. A timer
+                ' stopped by the flag but still in its last tick is disposed here, so it can't run on.
                 If FLTmFlag = False Then
+                    If FlTimer IsNot Nothing Then FlTimer.Dispose()
                     FlTimer = New System.Threading.Timer(C, Nothing, 0, 1000)
                     FLTmFlag = True
                 End If
