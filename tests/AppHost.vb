@@ -37,12 +37,17 @@ Partial Public Class AppHost
     End Sub
 
     ''' <summary>
-    ''' Waits until the device icon's flash timer has ended at its next tick, as a user's pause
-    ''' would; a new flash started before then leaves the old timer ticking.
+    ''' Waits until the device icon's flash has stopped and its timer's last ticks, which redraw
+    ''' the icon every 100 ms, have ended, as a user's pause would.
     ''' </summary>
     Public Sub Settle()
         WaitFor(Function() Not Form.FLTmFlag, 60)
-        Thread.Sleep(2100)
+        Dim icon As Drawing.Image = Nothing
+        Dim quiet = Diagnostics.Stopwatch.StartNew()
+        WaitFor(Of Boolean)(Function()
+                    If Form.Pb_Com.Image IsNot icon Then icon = Form.Pb_Com.Image : quiet.Restart()
+                    Return quiet.ElapsedMilliseconds > 2100
+                End Function, 60)
     End Sub
 
     ''' <summary>Runs the action on the UI thread.</summary>
