@@ -166,7 +166,8 @@ Public Class DataPageTests
             AppHost.WaitFor(Function() ZenneriaPrint.PrtDataTable IsNot Nothing AndAlso ZenneriaPrint.PrtDataTable.Rows.Count = 15, 10)
             Assert.Equal({"1", "PR-viewer", "ZENNERIA PR Series"}, {CStr(ZenneriaPrint.PrtPageMax), ZenneriaPrint.PrtTitle, ZenneriaPrint.PrtMonName})
             pv.Invoke(Sub() pv.Close())
-
+            ' The menu path clears the selection once its preview has closed.
+            AppHost.WaitFor(Function() m.DataGridView2.SelectedRows.Count = 0, 10)
             app.Ui(Sub()
                        m.DataGridView2.Rows(3).Selected = True
                        m.DataGridView2.Rows(8).Selected = True
