@@ -50,8 +50,9 @@ Partial Public Class MainForm
                                         0, 0, img.Width, img.Height, GraphicsUnit.Pixel, ia)
 
         img.Dispose()
-        ' Each call replaces the image with a newly drawn bitmap.
-        Pb_Com.Image = bmp
+        ' Each call replaces the image with a newly drawn bitmap. The flash ticks call this from
+        ' timer threads, so the image is set on the UI thread.
+        Me.Invoke(Sub() Pb_Com.Image = bmp)
 
     End Sub
 
