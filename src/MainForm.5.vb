@@ -364,16 +364,20 @@ Partial Public Class MainForm
     End Sub
 
     Sub ConnectionView()
+        ' The images and Enabled are set on the UI thread with Invoke, since the device scan calls
+        ' this from its own thread. Invoke throws if the form's handle has not been created yet.
         If zenneria.ConnectedEnable Then
-            Pn_Top.BackgroundImage = My.Resources.img_Topbg
-            Pb_rx_btn.Image = My.Resources.btn_rx
-            ' Enabled is marshalled to the UI thread with Invoke. Invoke throws if the form's
-            ' handle has not been created yet.
-            Me.Invoke(Sub() Pb_rx_btn.Enabled = True)
+            Me.Invoke(Sub()
+                          Pn_Top.BackgroundImage = My.Resources.img_Topbg
+                          Pb_rx_btn.Image = My.Resources.btn_rx
+                          Pb_rx_btn.Enabled = True
+                      End Sub)
         Else
-            Pn_Top.BackgroundImage = My.Resources.img_Topbg_d
-            Pb_rx_btn.Image = My.Resources.btn_rx_dis
-            Me.Invoke(Sub() Pb_rx_btn.Enabled = False)
+            Me.Invoke(Sub()
+                          Pn_Top.BackgroundImage = My.Resources.img_Topbg_d
+                          Pb_rx_btn.Image = My.Resources.btn_rx_dis
+                          Pb_rx_btn.Enabled = False
+                      End Sub)
         End If
 
     End Sub
