@@ -160,17 +160,10 @@ Partial Class AppHost
     End Function
 
     Private Shared Sub RegisterAndReceive()
-        Dim dir = Environment.CurrentDirectory
-        Using mon As New Monitor(dir), app As New AppHost(dir, idle:=False)
-            Answer(Of AttentionForm)(Sub(f) f.btn_Yes.PerformClick())
-            app.WaitIdle()
-            WaitFor(Function() Not Application.OpenForms.OfType(Of WaitForm).Any(Function(f) f.Visible), 10)
-            ' The connection flash stops a tick after the scan; receiving earlier leaves it running.
-            Thread.Sleep(2500)
-            app.Ui(Sub() Raise(app.Form.Pb_rx_btn, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)))
-            WaitFor(Function() File.Exists(Path.Combine(dir, "SYSTEM", Monitor.MFG & ".memory")), 30)
-            WaitFor(Function() Not Application.OpenForms.OfType(Of WaitForm).Any(Function(f) f.Visible), 10)
-            Thread.Sleep(2500)
+        Dim mon As Monitor = Nothing
+        Using app = WithMonitor(mon)
+            MonitorJobTests.Receive(app)
         End Using
+        mon.Dispose()
     End Sub
 End Class

@@ -11,7 +11,7 @@ Public Class DataPageTests
     End Sub
 
     Shared Sub ShowLog()
-        Dim mem = Path.Combine(Environment.CurrentDirectory, "SYSTEM", Monitor.MFG & ".memory")
+        Dim mem = MonitorJobTests.MemoryFile()
         File.Move(mem, mem & ".away")
         Using app As New AppHost(Environment.CurrentDirectory)
             app.SelectMonitor()

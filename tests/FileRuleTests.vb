@@ -78,7 +78,7 @@ Public Class FileRuleTests
         InitializeApplication()
         StructDT()
         ReadConfig(Monitor.MFG)
-        Dim memFile = Path.Combine(Environment.CurrentDirectory, "SYSTEM", Monitor.MFG & ".memory")
+        Dim memFile = MonitorJobTests.MemoryFile()
         Dim before = File.ReadAllBytes(memFile)
         Assert.Equal(0, ReadMemoryData(Monitor.MFG))
         Assert.Equal({15D, 99999999D, -99999999D}, {CDec(zenneria.DataTable0.Rows.Count), CDec(zenneria.DataTable0.Rows(8)(3)), CDec(zenneria.DataTable0.Rows(7)(3))})
