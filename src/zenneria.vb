@@ -226,6 +226,7 @@ Module zenneria
         Path.AddLine(ArcPoints(4), ArcPoints(5))
         Path.AddArc(ArcRect(3), 90, 90)
         Path.AddLine(ArcPoints(6), ArcPoints(7))
+        Path.CloseFigure()
 
         Return Path
     End Function

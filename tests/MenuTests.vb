@@ -134,4 +134,12 @@ Public Class MenuTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub RoundedShapeCoversTheControlButItsCorners()
+        Using g = Drawing.Graphics.FromImage(New Drawing.Bitmap(1, 1)), r As New Drawing.Region(zenneria.ModifierControl(13, New Drawing.Size(150, 22)))
+            Assert.False(r.IsEmpty(g))
+            Assert.Equal({True, True, False, False}, {r.IsVisible(75, 11), r.IsVisible(1, 11), r.IsVisible(0, 0), r.IsVisible(149, 21)})
+        End Using
+    End Sub
+
 End Class
