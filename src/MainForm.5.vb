@@ -574,6 +574,8 @@ Partial Public Class MainForm
         DGVFilter = String1
         ds.RowFilter = DGVFilter
         DataGridView2.DataSource = ds
+        DGV_Width()
+        DGSizeSet()
         DataGridView2.ClearSelection()
 
     End Sub

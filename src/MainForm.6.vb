@@ -414,13 +414,13 @@ Partial Public Class MainForm
         Dim dtCopy As New DataTable
         Dim dv1 As New DataView
         AddDG()
-        DGV_Width()
-        DGSizeSet()
         ' This filters a copy of DataTable1, so DataTable1.DefaultView is left untouched.
         dtCopy = DataTable1.Copy
         dv1 = dtCopy.DefaultView
         dv1.RowFilter = DGVFilter
         DataGridView2.DataSource = dv1
+        DGV_Width()
+        DGSizeSet()
 
         If DGV_Alert Then
             Pm1_btn_AL.BackgroundImage = My.Resources.btn_Sw3_onY
@@ -444,11 +444,11 @@ Partial Public Class MainForm
         Dim dtCopy As New DataTable
         Dim dv1 As New DataView
         AddDG()
-        DGV_Width()
-        DGSizeSet()
         dv1 = DataTable1.DefaultView
         dv1.RowFilter = DGVFilter
         DataGridView2.DataSource = dv1
+        DGV_Width()
+        DGSizeSet()
 
         If DGV_Error Then
             Pm1_btn_Err.BackgroundImage = My.Resources.btn_Sw3_onR
@@ -465,12 +465,12 @@ Partial Public Class MainForm
         Dim dtCopy As New DataTable
         Dim dv1 As New DataView
         AddDG()
-        DGV_Width()
-        DGSizeSet()
         ' RowFilter on DefaultView is shared by every binding to that view, not only this grid.
         dv1 = DataTable1.DefaultView
         dv1.RowFilter = DGVFilter
         DataGridView2.DataSource = dv1
+        DGV_Width()
+        DGSizeSet()
         If DGV_Alert Then
             Pm1_btn_AL.BackgroundImage = My.Resources.btn_Sw3_onY
             DataGridView2.Refresh()

@@ -39,12 +39,17 @@ Public Class DataPageTests
         Using app As New AppHost(Environment.CurrentDirectory)
             Dim m = app.Form
             app.SelectMonitor()
+            ' Every filter keeps the grid's headers, with LowAL hidden, and its date format.
+            Dim heads = "測定日時 spot 測定モード 残留塩素濃度 水温 警報設定値 校正日時 yy/MM/dd H:mm:ss"
             Dim shown = Function(act As Action) As String
-                            Dim s As String = Nothing
+                            Dim s As String = Nothing, h As String = Nothing
                             app.Ui(Sub()
                                        act()
                                        s = String.Join(" ", m.DataGridView2.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value & ":" & r.Cells(3).FormattedValue))
+                                       h = String.Join(" ", m.DataGridView2.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.HeaderText)) &
+                                           " " & m.DataGridView2.Columns(0).DefaultCellStyle.Format
                                    End Sub)
+                            Assert.Equal(heads, h)
                             Return s
                         End Function
             Dim click = Sub(c As Control) AppHost.Raise(c, "OnClick", EventArgs.Empty)
