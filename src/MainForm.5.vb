@@ -473,7 +473,7 @@ Partial Public Class MainForm
     Private Sub Tsm_Dir_Click(sender As Object, e As EventArgs) Handles Tsm_Dir.Click
         ' CurrentDir is joined directly to SystemDir here but with "\" in Tsh_Help_Click, so
         ' SystemDir must carry its own leading separator.
-        System.Diagnostics.Process.Start(zenneria.AldatiaFSSystem.CurrentDir & zenneria.AldatiaFSSystem.SystemDir)
+        zenneria.ShellOpen(zenneria.AldatiaFSSystem.CurrentDir & zenneria.AldatiaFSSystem.SystemDir)
     End Sub
 
     Private Sub Tsm_Exit_Click(sender As Object, e As EventArgs) Handles Tsm_Exit.Click
@@ -484,7 +484,7 @@ Partial Public Class MainForm
         Dim HelpFile As String = "PR-v_Help.pdf"
 
         If System.IO.File.Exists(zenneria.AldatiaFSSystem.CurrentDir & "\" & HelpFile) Then
-            System.Diagnostics.Process.Start(zenneria.AldatiaFSSystem.CurrentDir & "\" & HelpFile)
+            zenneria.ShellOpen(zenneria.AldatiaFSSystem.CurrentDir & "\" & HelpFile)
         Else
             ErrorWindow("HelpNotFound")
         End If
@@ -495,7 +495,7 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub Tsh_Zenneria_Click(sender As Object, e As EventArgs) Handles Tsh_Zenneria.Click
-        System.Diagnostics.Process.Start("https://www.vendor.example")
+        zenneria.ShellOpen("https://www.vendor.example")
 
     End Sub
 

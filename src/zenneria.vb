@@ -405,6 +405,18 @@ Module zenneria
     End Function
 
     ''' <summary>
+    ''' Opens a folder, file or address the way the desktop does. Mono's shell execute reaches
+    ''' no opener on Linux, so there xdg-open gets it, with the program's "\" turned into "/".
+    ''' </summary>
+    Public Sub ShellOpen(ByVal Target As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            System.Diagnostics.Process.Start("xdg-open", """" & Target.Replace("\", "/") & """")
+        Else
+            System.Diagnostics.Process.Start(Target)
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Cuts to DecimalPoint places with Floor rather than rounding: 1.239 with 2 gives "1.23" and
     ''' -1.231 gives "-1.24". N formats add culture group separators, so 1234.5 with 1 gives
     ''' "1,234.5". Large values can overflow the Decimal multiply.

@@ -59,7 +59,16 @@ Public Class MenuTests
     <Fact>
     Public Sub VersionAndHelpShowTheirDialogsAndFolderAndSiteGoToTheDesktop()
         Environment.CurrentDirectory = AppHost.NewDir()
+        ' A recording xdg-open stands first on PATH, so the desktop's part is the same on every machine.
+        Dim bin = AppHost.NewDir()
+        File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & Path.Combine(bin, "opened") & """" & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(bin, "xdg-open")).WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", bin & ":" & Environment.GetEnvironmentVariable("PATH"))
         Fresh.Run(AddressOf VersionAndHelp)
+        Dim opened = Function() If(File.Exists(Path.Combine(bin, "opened")), File.ReadAllLines(Path.Combine(bin, "opened")), {})
+        AppHost.WaitFor(Function() opened().Length = 3, 10)
+        Dim dir = Environment.CurrentDirectory
+        Assert.Equal({dir & "/PR-v_Help.pdf", dir & "/SYSTEM", "https://www.vendor.example"}, opened().OrderBy(Function(l) l))
     End Sub
 
     Shared Sub VersionAndHelp()
@@ -74,12 +83,11 @@ Public Class MenuTests
             Assert.Equal("Version 1.01", version)
             m.BeginInvoke(Sub() m.Tsh_Help.PerformClick())
             Assert.Equal("ヘルプファイルが見つかりませんでした。", AppHost.Attention())
-            ' Mono hands a folder or address to the first of these it finds; with none, Process.Start throws.
-            Dim desktop = {"xdg-open", "gnome-open", "kfmclient"}.Any(Function(h) Environment.GetEnvironmentVariable("PATH").Split(":"c).Any(Function(d) File.Exists(Path.Combine(d, h))))
-            If desktop Then
-                app.Ui(Sub() m.Tsm_Dir.PerformClick())
-                app.Ui(Sub() m.Tsh_Zenneria.PerformClick())
-            End If
+            File.WriteAllText("PR-v_Help.pdf", "")
+            For Each item In {m.Tsm_Dir, m.Tsh_Help, m.Tsh_Zenneria}
+                app.Ui(Sub() item.PerformClick())
+            Next
+            Assert.True(m.Visible)
         End Using
     End Sub
 
