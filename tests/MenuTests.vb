@@ -60,12 +60,12 @@ Public Class MenuTests
     Public Sub VersionAndHelpShowTheirDialogsAndFolderAndSiteGoToTheDesktop()
         Environment.CurrentDirectory = AppHost.NewDir()
         ' A recording xdg-open stands first on PATH, so the desktop's part is the same on every machine.
-        Dim bin = AppHost.NewDir()
-        File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & Path.Combine(bin, "opened") & """" & vbLf)
+        Dim bin = AppHost.NewDir(), log = Path.Combine(bin, "opened")
+        File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & log & """" & vbLf)
         Process.Start("chmod", "+x " & Path.Combine(bin, "xdg-open")).WaitForExit()
         Environment.SetEnvironmentVariable("PATH", bin & ":" & Environment.GetEnvironmentVariable("PATH"))
         Fresh.Run(AddressOf VersionAndHelp)
-        Dim opened = Function() If(File.Exists(Path.Combine(bin, "opened")), File.ReadAllLines(Path.Combine(bin, "opened")), {})
+        Dim opened = Function() If(File.Exists(log), File.ReadAllLines(log), {})
         AppHost.WaitFor(Function() opened().Length = 3, 10)
         Dim dir = Environment.CurrentDirectory
         Assert.Equal({dir & "/PR-v_Help.pdf", dir & "/SYSTEM", "https://www.vendor.example"}, opened().OrderBy(Function(l) l))
