@@ -44,6 +44,12 @@ Public Class Monitor
         Next_()
     End Sub
 
+    ''' <summary>Puts the monitor in a mode that answers BUSY, or back to standby.</summary>
+    Public Sub SetBusy(busy As Boolean)
+        Proc.StandardInput.WriteLine(If(busy, "busy", "idle"))
+        Next_()
+    End Sub
+
     ''' <summary>Asks the monitor a protocol command on its console, for its state: "GETP 1" gives "OK 0".</summary>
     Public Function Ask(cmd As String) As String
         Proc.StandardInput.WriteLine(cmd)

@@ -6,6 +6,8 @@
 ' Start (in the program's working directory):  mono PRMonitor.exe DN123456 11401240001 COM7
 ' It prints "ready COM7 -> /dev/pts/N" once listening. Lines on its standard input:
 '   rec   adds one new measurement to every spot (prints "recorded")
+'   busy  puts it in a mode that does not communicate: every serial command gets BUSY (prints "busy")
+'   idle  brings it back to communication standby (prints "idle")
 '   quit  (or end of input) removes ./COMn and the plugged entry, then exits.
 '   any other line is answered like a serial command; the reply is printed after "> ".
 ' Every command that arrives on the serial line is printed after "< ".
@@ -68,6 +70,7 @@ Module Program
     Private ReadOnly Cal(4) As DateTime
     Private ClockOffset As TimeSpan
     Private LastStamp As DateTime
+    Private Busy As Boolean
 
     Sub Main(args As String())
         Serial = args(0) : Mfg = args(1) : Com = args(2)
@@ -106,6 +109,11 @@ Module Program
                     Next
                 End SyncLock
                 Console.WriteLine("recorded")
+            ElseIf line.Trim().ToLower() = "busy" OrElse line.Trim().ToLower() = "idle" Then
+                SyncLock Gate
+                    Busy = line.Trim().ToLower() = "busy"
+                End SyncLock
+                Console.WriteLine(line.Trim().ToLower())
             ElseIf line.Trim() <> "" Then
                 SyncLock Gate
                     Console.WriteLine("> " & Answer(line.Trim()).TrimEnd().Replace(vbCrLf, " | "))
@@ -212,7 +220,7 @@ Module Program
                         Dim cmd = Sjis.GetString(line.ToArray()).Trim()
                         Console.WriteLine("< " & cmd)
                         SyncLock Gate
-                            reply = Answer(cmd)
+                            reply = If(Busy, "BUSY" & vbCrLf, Answer(cmd))
                         End SyncLock
                         Dim bytes = Sjis.GetBytes(reply)
                         Dim done = 0
