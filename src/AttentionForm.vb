@@ -45,7 +45,7 @@ Public Class AttentionForm
         Get
             Const CS_DROPSHADOW As Integer = &H20000
             Dim cp As CreateParams = MyBase.CreateParams
-            cp.ClassStyle = CS_DROPSHADOW
+            cp.ClassStyle = cp.ClassStyle Or CS_DROPSHADOW
             Return cp
         End Get
     End Property

@@ -28,7 +28,7 @@ Public Class CheckButton
     Private DisImage As Image
 
     Sub New()
-        ' This is read once, at construction. An Image assigned later never updates it.
+        ' Empty at construction; the image shown before the first uncheck is kept below.
         EnImage = Me.Image
     End Sub
 
@@ -42,6 +42,7 @@ Public Class CheckButton
                 Me.Image = EnImage
             Else
                 If IsNothing(DisImage) Then Exit Sub
+                If Me.Image IsNot DisImage Then EnImage = Me.Image
                 Me.Image = DisImage
 
             End If

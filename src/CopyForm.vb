@@ -19,7 +19,7 @@ Public Class CopyForm
     Protected Overrides ReadOnly Property CreateParams() As CreateParams
         Get
             Dim cp As CreateParams = MyBase.CreateParams
-            cp.ClassStyle = &H20000
+            cp.ClassStyle = cp.ClassStyle Or &H20000
             Return cp
         End Get
     End Property

@@ -179,17 +179,21 @@ Public Class DevicePanel
         ' name with no matching control makes Controls return Nothing, and reading .Name on it
         ' throws.
         For i As Integer = 1 To Dev_Item
-            If MainForm.Pn_LLItem.Controls("dv_0" & i).Name = EnableDevice Then
-                PanelMode = ModeEnable
-            End If
-            ModeRefrect()
+            With CType(MainForm.Pn_LLItem.Controls("dv_0" & i), DevicePanel)
+                If .Name = EnableDevice Then
+                    .PanelMode = ModeEnable
+                End If
+                .ModeRefrect()
+            End With
         Next i
     End Sub
     Public Sub ModeClearAll()
         For i As Integer = 1 To Dev_Item
             Dim DevName As String = MainForm.Pn_LLItem.Controls("dv_0" & i).Name
-            PanelMode = ModeDefault
-            ModeRefrect()
+            With CType(MainForm.Pn_LLItem.Controls(DevName), DevicePanel)
+                .PanelMode = ModeDefault
+                .ModeRefrect()
+            End With
         Next i
     End Sub
     ''' <summary>
@@ -404,9 +408,6 @@ Public Class DevicePanel
                         End If
                     Else
                         Dev_Info(ItemNo).dv_date = Now.ToString("yyyy/MM/dd HH:mm:ss")
-                        ' Dev_Cfg_org is refreshed before the files are written, so it already
-                        ' holds the saved state.
-                        Dev_Cfg_org = DeepClone(Of DEVICE_CONFIG)(Dev_Cfg)
                         ' If either write returns -1, the Catch shows the error. The animation and
                         ' the page switch below are then skipped, so the settings page stays open.
                         If WriteConfig() = -1 Then
@@ -415,16 +416,19 @@ Public Class DevicePanel
                         If WriteDevices() = -1 Then
                             Throw New Exception("FileWriteErr")
                         End If
+                        ' Dev_Cfg_org is refreshed only once the files are written, so a failed
+                        ' write is still seen as a change at the next close.
+                        Dev_Cfg_org = DeepClone(Of DEVICE_CONFIG)(Dev_Cfg)
                     End If
                 ElseIf SetResult = 5 Then
                     Dev_Info(ItemNo).dv_date = Now.ToString("yyyy/MM/dd HH:mm:ss")
-                    Dev_Cfg_org = DeepClone(Of DEVICE_CONFIG)(Dev_Cfg)
                     If WriteConfig() = -1 Then
                         Throw New Exception("FileWriteErr")
                     End If
                     If WriteDevices() = -1 Then
                         Throw New Exception("FileWriteErr")
                     End If
+                    Dev_Cfg_org = DeepClone(Of DEVICE_CONFIG)(Dev_Cfg)
                 End If
                 ImageRotate(False).GetAwaiter()
                 MainForm.PanelManager1.SelectedPanel = MainForm.ManagedPanel1
@@ -808,24 +812,24 @@ Public Class DevicePanel
                             ' stores a "yyyy/MM/dd HH:mm:ss" string in dv_date.
                             Dev_Cfg.LastUpdate = Now
                             Dev_Info(ItemNo).dv_date = Now
-                            Dev_Cfg_org = DeepClone(Of DEVICE_CONFIG)(Dev_Cfg)
                             If WriteConfig() = -1 Then
                                 Throw New Exception("FileWriteErr")
                             End If
                             If WriteDevices() = -1 Then
                                 Throw New Exception("FileWriteErr")
                             End If
+                            Dev_Cfg_org = DeepClone(Of DEVICE_CONFIG)(Dev_Cfg)
                         End If
                     ElseIf SetResult = 5 Then
                         Dev_Cfg.LastUpdate = Now
                         Dev_Info(ItemNo).dv_date = Now
-                        Dev_Cfg_org = DeepClone(Of DEVICE_CONFIG)(Dev_Cfg)
                         If WriteConfig() = -1 Then
                             Throw New Exception("FileWriteErr")
                         End If
                         If WriteDevices() = -1 Then
                             Throw New Exception("FileWriteErr")
                         End If
+                        Dev_Cfg_org = DeepClone(Of DEVICE_CONFIG)(Dev_Cfg)
                     End If
                     ImageRotate(False).GetAwaiter()
                     MainForm.PanelManager1.SelectedPanel = MainForm.ManagedPanel1

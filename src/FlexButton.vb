@@ -49,7 +49,8 @@ Public Class FlexButton
 
     'リサイズイベント
     Protected Overrides Sub OnResize(e As EventArgs)
-        ' Redraws from the current ClientRectangle; pb_Base keeps the size it was given on load.
+        ' pb_Base follows the new size before the border is redrawn from the ClientRectangle.
+        Me.pb_Base.Size = Me.Size
         Call Me.rRect(Me.pb_Base, cr)
         MyBase.OnResize(e)
     End Sub
@@ -123,9 +124,12 @@ Public Class FlexButton
                 '後始末
                 penBack.Dispose()
                 penBorder.Dispose()
+                brBack.Dispose()
                 g.Dispose()
 
+                Dim OldImage As Image = o.Image
                 o.Image = bmp
+                If OldImage IsNot Nothing Then OldImage.Dispose()
 
             Catch ex As Exception
 

@@ -675,6 +675,9 @@ Partial Public Class MainForm
             Dim MsgFont As Font = New Font("游ゴシック", 14)
 
             MessageSpace = gr.MeasureString(Msg, MsgFont).Width
+            MsgFont.Dispose()
+            gr.Dispose()
+            bmp.Dispose()
         Catch ex As Exception
             MessageSpace = -1
         End Try

@@ -57,7 +57,7 @@ Partial Public Class MainForm
                 Else
                     For i = 0 To UBound(zenneria.Dev_Info)
                         If zenneria.Dev_Info(i).dv_port IsNot "" Then
-                            DisconnectSerial(zenneria.Dev_Info(i).dv_serial)
+                            DisconnectSerial(zenneria.Dev_Info(i).dv_port)
                             zenneria.Dev_Info(i).dv_port = ""
                         End If
                     Next
@@ -88,10 +88,10 @@ Partial Public Class MainForm
                 Dim a As Boolean
                 Dim p As Integer
 
-                ' zz holds exactly the number of removed entries. For example, 3 old entries
-                ' (UBound 2) and 1 current entry (UBound 0) give 2 - 0 - 1 = 1, which is two
-                ' slots.
-                ReDim zz(UBound(zenneriaSerial.ConnectMFG_org) - UBound(zenneriaSerial.ConnectMFG) - 1)
+                ' zz gets a slot for every old entry, since a monitor plugged in during the same
+                ' interval can leave more entries removed than the difference in length, and is
+                ' cut to the removed ones after the loop.
+                ReDim zz(UBound(zenneriaSerial.ConnectMFG_org))
                 For i = 0 To UBound(zenneriaSerial.ConnectMFG_org)
                     If Array.IndexOf(zenneriaSerial.ConnectMFG, zenneriaSerial.ConnectMFG_org(i).SerialNo) >= 0 Then
                         a = True
@@ -111,6 +111,7 @@ Partial Public Class MainForm
                         a = False
                     End If
                 Next
+                ReDim Preserve zz(p - 1)
                 If PanelManager1.SelectedPanel.Name = "ManagedPanel2" Then
                     i = Array.IndexOf(zenneria.Dev_Info, zenneria.OpenDevMFG)
 
@@ -205,10 +206,13 @@ Partial Public Class MainForm
                                 ' Up to 20 open attempts. "Already open" stops at once. "Denied"
                                 ' waits 500 ms and tries again, so this can block for about 10
                                 ' seconds. Both checks match Japanese exception text, so they only
-                                ' work when .NET reports errors in Japanese.
+                                ' work when .NET reports errors in Japanese. strErr starts empty for
+                                ' each port and is emptied again once the port opens.
+                                strErr = ""
                                 For trash = 1 To 20
                                     Try
                                         SerialPort1.Open()
+                                        strErr = ""
                                         Exit For
                                     Catch ex As Exception
                                         If InStr(ex.Message, "ポートは既に") > 0 Then
@@ -308,8 +312,7 @@ Partial Public Class MainForm
                                                 zenneria.StandByOk = -1
                                                 zenneria.MonitorStatus = "通信中・・・"
                                                 zenneria.WaitFormMessage = "新しいモニタを登録中です。" & vbCrLf & "しばらくお待ちください。"
-                                                ' GetDevParm clears ThreadEnable on its OK and NG
-                                                ' returns.
+                                                ' GetDevParm clears ThreadEnable on every return.
                                                 zenneria.ThreadEnable = True
                                                 Dim tx As New Threading.Thread(AddressOf thread_WaitForm)
                                                 tx.Start()
@@ -322,6 +325,9 @@ Partial Public Class MainForm
                                                 End If
 
                                                 Dim sstr As String = GetDevParm(MFG_No)
+                                                ' The wait form's thread has closed it before any
+                                                ' notice below is shown.
+                                                tx.Join()
 
                                                 '読み込み成功時
                                                 If sstr = "OK" Then
@@ -659,6 +665,9 @@ NGReturn:
                 Return msr
             End If
         Catch ex As Exception
+            ' The port is released and the wait form ended here too, as on the OK and NG returns.
+            SerialPort1.Close()
+            zenneria.ThreadEnable = False
             ' These checks match Japanese exception messages. "別のプロセス" means the file is held by
             ' another process.
             If InStr(ex.Message, "アクセスが拒否されました") Then

@@ -84,8 +84,9 @@ Partial Public Class MainForm
             jParamNo = 11 + TankNumber
             jResult = CallRx(GetParam(jParamNo), 0, 1)
             ' CallRx returns error text instead of throwing. Only this CDec turns a bad reply into
-            ' -1, and by then mMode and cMode may already hold such text.
-            Dev_Cfg.TankCfg(TankNumber).LowAlerm = CDec(jResult)
+            ' -1, and by then mMode and cMode may already hold such text. The alarm arrives in
+            ' hundredths, as SendParam writes it.
+            Dev_Cfg.TankCfg(TankNumber).LowAlerm = CDec(jResult) / 100
             GetCopyParam = 0
         Catch ex As Exception
             GetCopyParam = -1
@@ -279,8 +280,8 @@ Partial Public Class MainForm
                     Loop
                     iRead = iRead.Replace(vbCr, "") _
                             .Replace(vbLf, "")
-                    ' Any first reply other than OK ends the whole download, and rows already read
-                    ' for earlier tanks are not merged.
+                    ' Any first reply other than OK ends the whole download with that reply, and rows
+                    ' already read for earlier tanks are not merged.
                     If iRead = "OK" Then
                         '成功
                         iDateTime_0 = ""
@@ -384,7 +385,7 @@ Partial Public Class MainForm
                             iDateTime_0 = iDateTime
                         Next
                     Else
-                        Return jResult
+                        Return iRead
                     End If
                 End If
                 jIndex = jIndex + 1
@@ -404,7 +405,7 @@ Partial Public Class MainForm
                 jResult = ex.Message
                 Return jResult
             End If
-            If ex.Message = "アクセスが拒否されました" Then
+            If InStr(ex.Message, "アクセスが拒否されました") > 0 Then
                 jResult = "拒否"
                 Return jResult
             End If
@@ -414,6 +415,9 @@ Partial Public Class MainForm
             Else
                 Return jResult
             End If
+        Finally
+            ' Every return, the early ones for BUSY or a bad reply included, releases the port.
+            SerialPort1.Close()
         End Try
         Return jResult
     End Function

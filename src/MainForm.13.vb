@@ -50,9 +50,15 @@ Partial Public Class MainForm
                                         0, 0, img.Width, img.Height, GraphicsUnit.Pixel, ia)
 
         img.Dispose()
-        ' Each call replaces the image with a newly drawn bitmap. The flash ticks call this from
-        ' timer threads, so the image is set on the UI thread.
-        Me.Invoke(Sub() Pb_Com.Image = bmp)
+        ia.Dispose()
+        g.Dispose()
+        ' Each call replaces the image with a newly drawn bitmap and disposes the old one. The
+        ' flash ticks call this from timer threads, so the image is set on the UI thread.
+        Me.Invoke(Sub()
+                      Dim OldImage As Image = Pb_Com.Image
+                      Pb_Com.Image = bmp
+                      If OldImage IsNot Nothing Then OldImage.Dispose()
+                  End Sub)
 
     End Sub
 

@@ -268,12 +268,11 @@ Partial Public Class MainForm
             ElseIf PanelManager1.SelectedIndex = 1 Then
                 PartsSize()
                 Pb_Ret.Visible = True
-                ' If OpenDevMFG is not in Dev_Info, i is -1. Because And evaluates both sides,
-                ' Dev_Info(i) is indexed even when ConnectedEnable is False, and the exception
-                ' goes to ErrorWindow.
+                ' If OpenDevMFG is not in Dev_Info, i is -1. AndAlso reads Dev_Info(i) only while
+                ' connected; then a missing entry throws, and the exception goes to ErrorWindow.
                 i = Array.IndexOf(zenneria.Dev_Info, zenneria.OpenDevMFG)
 
-                If zenneria.ConnectedEnable And zenneria.Dev_Info(i).dv_port <> "" Then
+                If zenneria.ConnectedEnable AndAlso zenneria.Dev_Info(i).dv_port <> "" Then
                     Pb_tx_btn.Visible = True
                 Else
                     Pb_tx_btn.Visible = False
@@ -360,9 +359,9 @@ Partial Public Class MainForm
                 Pn_LLItem.Controls.Remove(RemoveObject)   '発見したのなら削除
             Next
 
-            ' j stays -1 when OpenDevMFG is not found; no panel is then marked as selected or
-            ' stored in OpenSetting.
-            Dim j = Array.IndexOf(zenneria.Dev_Info, zenneria.OpenDevMFG)
+            ' j stays -1 when OpenDevMFG is not found or there is no device list; no panel is
+            ' then marked as selected or stored in OpenSetting.
+            Dim j = If(IsNothing(zenneria.Dev_Info), -1, Array.IndexOf(zenneria.Dev_Info, zenneria.OpenDevMFG))
             If IsNothing(zenneria.Dev_Info) = False Then
                 For i = 1 To zenneria.Dev_Item
                     resultInfo.Add(zenneria.Dev_Info(i - 1))

@@ -215,7 +215,8 @@ Partial Public Class MainForm
          Handles Me.MouseDown
 
         ' Only the top 24 px strip starts a drag, standing in for a title bar on the borderless
-        ' form. There is no dragging while maximized.
+        ' form. There is no dragging while maximized. An empty MousePoint means no drag.
+        MousePoint = Point.Empty
         If WindowMode <> 2 Then
             If (e.X > 0) And (e.X < Me.Width) And
                (e.Y > 0) And (e.Y < 24) Then
@@ -233,7 +234,7 @@ Partial Public Class MainForm
         Handles Me.MouseMove
 
         If WindowMode <> 2 Then
-            If (e.Button And MouseButtons.Left) = MouseButtons.Left Then
+            If (e.Button And MouseButtons.Left) = MouseButtons.Left AndAlso Not MousePoint.IsEmpty Then
 
                 ' The form moves by the cursor's offset from the point grabbed in MouseDown, so
                 ' that point stays under the cursor.
@@ -246,9 +247,9 @@ Partial Public Class MainForm
 
     Private Sub MainForm_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
 
-        If (e.Button And MouseButtons.Left) = MouseButtons.Left Then
+        If (e.Button And MouseButtons.Left) = MouseButtons.Left AndAlso WindowMode <> 2 Then
             ' Bounds are saved after each left-button release, so a later restore or close starts
-            ' from where the window was dropped.
+            ' from where the window was dropped. Maximized bounds are not kept.
             zenneria.AldatiaFSSystem.LastLocation = Me.DesktopLocation
             zenneria.AldatiaFSSystem.LastWindowSize = Me.Size
         End If
@@ -330,7 +331,7 @@ Partial Public Class MainForm
                         Exit Sub
                     ElseIf WindowModeRst = 2 Then
                         Me.SetDesktopLocation(clientScr.WorkingArea.X - 8, clientScr.WorkingArea.Y)
-                        Me.Size = New Size(clientScr.WorkingArea.Width + 16, clientScr.WorkingArea.Height + 16)
+                        Me.Size = New Size(clientScr.WorkingArea.Width + 16, clientScr.WorkingArea.Height + 8)
                         WindowMode = 2
                         Btn_Max.Image = My.Resources.img_nomal
                         Pm2_tb_T1Und.TextVarticalAlign = VerticalAlignment.Center
@@ -465,6 +466,7 @@ Partial Public Class MainForm
                 My.Forms.MainFormShade.Close()
                 Me.Activate()
             Catch ex As Exception
+                My.Forms.MainFormShade.Close()
                 ErrorWindow(ex.Message)
             End Try
         End If

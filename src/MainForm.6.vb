@@ -153,39 +153,39 @@ Partial Public Class MainForm
             Dim utf8Ed As Encoding = DefEncode
 
             Fname = ExpProp.Directory & "\" & ExpProp.FileName
-            Dim sw As New IO.StreamWriter(Fname, False, utf8Ed)
-            sw.WriteLine("測定日時,spot,測定モード,残留塩素濃度,水温,下限警報,校正日時")
-            ' adRow counts down from Count-1 to 0 and the loop variable is unused. Rows are
-            ' therefore written in reverse SelectedRows order.
-            Dim adRow As Integer = DataGridView2.SelectedRows.Count - 1
-            For Each row As System.Windows.Forms.DataGridViewRow In DataGridView2.SelectedRows
-                Dim row_cnt As Integer = adRow
-                With DataGridView2.SelectedRows(row_cnt)
-                    strBff &= CDate(.Cells(0).Value).ToString("yyyy/MM/dd HH:mm:ss") & ","
-                    strBff &= CInt(.Cells(1).Value) & ","
-                    strBff &= CStr(.Cells(2).Value) & ","
-                    Dim Dst As String = CStr(.Cells(3).Value)
-                    ' The device reports out-of-range concentration as ±99999999. It is written as
-                    ' text instead of the number.
-                    If Dst = "99999999" Or Dst = "-99999999" Then
-                        If Dst = "99999999" Then Dst = "OVER"
-                        If Dst = "-99999999" Then Dst = "UNDER"
-                    End If
-                    strBff &= Dst & ","
-                    strBff &= CDec(.Cells(4).Value).ToString("N1") & ","
-                    Dst = CStr(.Cells(5).Value)
-                    ' A non-numeric alarm cell throws here and the whole export returns -1.
-                    If CInt(Dst) = 0 Then Dst = "OFF"
-                    strBff &= Dst & ","
-                    ' Cell 6, the alarm flag, is not exported. The 7 values match the 7 header
-                    ' fields.
-                    strBff &= CDate(.Cells(7).Value).ToString("yyyy/MM/dd HH:mm:ss")
-                End With
-                sw.WriteLine(strBff)
-                strBff = ""
-                adRow -= 1
-            Next
-            sw.Close()
+            Using sw As New IO.StreamWriter(Fname, False, utf8Ed)
+                sw.WriteLine("測定日時,spot,測定モード,残留塩素濃度,水温,下限警報,校正日時")
+                ' adRow counts down from Count-1 to 0 and the loop variable is unused. Rows are
+                ' therefore written in reverse SelectedRows order.
+                Dim adRow As Integer = DataGridView2.SelectedRows.Count - 1
+                For Each row As System.Windows.Forms.DataGridViewRow In DataGridView2.SelectedRows
+                    Dim row_cnt As Integer = adRow
+                    With DataGridView2.SelectedRows(row_cnt)
+                        strBff &= CDate(.Cells(0).Value).ToString("yyyy/MM/dd HH:mm:ss") & ","
+                        strBff &= CInt(.Cells(1).Value) & ","
+                        strBff &= CStr(.Cells(2).Value) & ","
+                        Dim Dst As String = CStr(.Cells(3).Value)
+                        ' The device reports out-of-range concentration as ±99999999. It is written as
+                        ' text instead of the number.
+                        If Dst = "99999999" Or Dst = "-99999999" Then
+                            If Dst = "99999999" Then Dst = "OVER"
+                            If Dst = "-99999999" Then Dst = "UNDER"
+                        End If
+                        strBff &= Dst & ","
+                        strBff &= CDec(.Cells(4).Value).ToString("N1") & ","
+                        Dst = CStr(.Cells(5).Value)
+                        ' A non-numeric alarm cell throws here and the whole export returns -1.
+                        If CDec(Dst) = 0 Then Dst = "OFF"
+                        strBff &= Dst & ","
+                        ' Cell 6, the alarm flag, is not exported. The 7 values match the 7 header
+                        ' fields.
+                        strBff &= CDate(.Cells(7).Value).ToString("yyyy/MM/dd HH:mm:ss")
+                    End With
+                    sw.WriteLine(strBff)
+                    strBff = ""
+                    adRow -= 1
+                Next
+            End Using
             Return 0
         Catch ex As Exception
             ' Lock detection matches the localized exception text. Under another UI language, a
@@ -287,7 +287,7 @@ Partial Public Class MainForm
                     sht.Cell(hd, 5).Value = CDec(.Cells(4).Value)
                     sht.Cell(hd, 5).Style.NumberFormat.SetFormat("0.0")
                     CellVal = CStr(.Cells(5).Value)
-                    If CInt(CellVal) = 0 Then
+                    If CDec(CellVal) = 0 Then
                         CellVal = "OFF"
                         sht.Cell(hd, 6).Value = CStr(CellVal)
                         sht.Cell(hd, 6).Style.Alignment.Horizontal = XLAlignmentHorizontalValues.Right
@@ -504,7 +504,7 @@ Partial Public Class MainForm
             'Typeは[clear:0]/Initial:1 xx分の指定
             NG = False
             strBff = "データメモリをクリアします。"
-            ' A second click while the confirmation is open closes it.
+            ' A second click while the confirmation is open closes it, and nothing is cleared.
             If TankSetForm.Visible = False Then
                 rclpos = CType(sender, Button).PointToScreen(New Point(0, 0))
                 ' Places the 240x320 confirmation to the left of the button and 240 px above it.
@@ -524,6 +524,7 @@ Partial Public Class MainForm
                 End If
             Else
                 TankSetForm.Close()
+                Exit Sub
             End If
 
             If NG Then
@@ -563,6 +564,7 @@ Partial Public Class MainForm
                 End If
             Else
                 TankSetForm.Close()
+                Exit Sub
             End If
 
             If NG Then

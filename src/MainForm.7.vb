@@ -378,6 +378,10 @@ Partial Public Class MainForm
 CopyEndLine:
                     If CfgFlg Then
                         ErrorWindow("CopyErr")
+                        ' The copy states were reset above, so the icons follow them here too.
+                        CopyIconSet()
+                        DeviceEnableSet()
+                        SerialPort1.Close()
                         Exit Sub
                     Else
                         Dev_Info(DevIdx).dv_date = Now.ToString("yyyy/MM/dd HH:mm:ss")
@@ -399,12 +403,13 @@ CopyEndLine:
             DeviceEnableSet()
 
         Catch ex As Exception
+            SerialPort1.Close()
             ErrorWindow(ex.Message)
             Exit Sub
         End Try
 
-        ' The port is closed only on the normal path; the Exit Sub branches above return before
-        ' reaching this.
+        ' The port is closed here on the normal path; the Exit Sub branches above close it
+        ' themselves.
         If SerialPort1.IsOpen = True Then
             SerialPort1.Close()
         End If

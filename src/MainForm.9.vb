@@ -235,7 +235,7 @@ Partial Public Class MainForm
             Else
                 MsgBox("aldatiaTextBoxエラー")
             End If
-            If Dev_Info(line).dv_pctime = False Then
+            If Dev_Info(line).dv_pctime Then
                 Pm2_btn_Otime.BackgroundImage = My.Resources.tgl2_on
                 Pm2_lb_Otimeon.ForeColor = Zenneria_Color.Strong
                 Pm2_lb_Otimeoff.ForeColor = Color.LightGray
@@ -503,11 +503,14 @@ Partial Public Class MainForm
         ' MouseDown on item 0 marks the next job as a real print (PPrePrint = 1). Mono's dialog
         ' has a ToolBar as control 0 instead, whose print button (button 0) is handled below.
         If TypeOf PrintPreviewDialog1.Controls.Item(1) Is ToolStrip Then
+            RemoveHandler CType(PrintPreviewDialog1.Controls.Item(1), ToolStrip).Items(0).MouseDown, AddressOf PPrintClick
             AddHandler CType(PrintPreviewDialog1.Controls.Item(1), ToolStrip).Items(0).MouseDown, AddressOf PPrintClick
         Else
             RemoveHandler CType(PrintPreviewDialog1.Controls.Item(0), ToolBar).ButtonClick, AddressOf PPrintBarClick
             AddHandler CType(PrintPreviewDialog1.Controls.Item(0), ToolBar).ButtonClick, AddressOf PPrintBarClick
         End If
+        ' The dialog is reused, so each handler is removed before it is added again.
+        RemoveHandler PrintPreviewDialog1.MouseWheel, AddressOf PPrintWheel
         AddHandler PrintPreviewDialog1.MouseWheel, AddressOf PPrintWheel
         ' Each time the dialog opens, paging starts from the first page.
         CurrentPage = 0
@@ -546,13 +549,14 @@ Partial Public Class MainForm
                 ChgPageParam = 1
             End If
             ' This is the number of pages shown at once. The start page is clamped so the last
-            ' screen stays full; for example, 7 pages in a 1x2 layout allow start pages 0 to 5.
+            ' screen stays full; for example, 7 pages in a 1x2 layout allow start pages 0 to 5,
+            ' and fewer pages than the layout shows keep start page 0.
             CntPage = PrintPreviewDialog1.PrintPreviewControl.Columns * PrintPreviewDialog1.PrintPreviewControl.Rows
             CurrentPage += ChgPageParam
             If CurrentPage <= 0 Then
                 CurrentPage = 0
             ElseIf CurrentPage >= (PrtPageMax - CntPage) Then
-                CurrentPage = PrtPageMax - CntPage
+                CurrentPage = Math.Max(PrtPageMax - CntPage, 0)
             End If
             PrintPreviewDialog1.PrintPreviewControl.StartPage = CurrentPage
         End If

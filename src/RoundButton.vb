@@ -108,8 +108,11 @@ Public Class RoundButton
                 g0.FillRectangle(br, New Rectangle(x1, y1, w1, w3))
 
                 p.Dispose()
+                br.Dispose()
                 g0.Dispose()
+                Dim OldImage As Image = o.Image
                 o.Image = hbmp00
+                If OldImage IsNot Nothing Then OldImage.Dispose()
             Catch ex As Exception
                 ' Errors such as a zero-sized picture box, which the Bitmap constructor rejects,
                 ' are shown in a message box instead of being raised.

@@ -15,6 +15,7 @@ Public Class RoundForm
         End Get
         Set(ByVal Value As Single)
             pr = Value
+            Me.Region = New System.Drawing.Region(ModifierControl(pr, Size))
         End Set
     End Property
     Public Property Message As String
@@ -30,7 +31,7 @@ Public Class RoundForm
     Protected Overrides ReadOnly Property CreateParams() As CreateParams
         Get
             Dim cp As CreateParams = MyBase.CreateParams
-            cp.ClassStyle = &H20000
+            cp.ClassStyle = cp.ClassStyle Or &H20000
             Return cp
         End Get
     End Property

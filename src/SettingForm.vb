@@ -23,8 +23,8 @@ Public Class SettingForm
     Protected Overrides ReadOnly Property CreateParams As System.Windows.Forms.CreateParams
         Get
             Dim p = MyBase.CreateParams
-            ' This assignment replaces every class style bit the base set, leaving only this one.
-            p.ClassStyle = &H20000
+            ' The drop shadow is added to the class style bits the base set.
+            p.ClassStyle = p.ClassStyle Or &H20000
             Return p
         End Get
     End Property
@@ -73,6 +73,8 @@ Public Class SettingForm
         ICB_PrtName.SelectedItem = tmpPrinter
         vHitFlag = False
 
+        ' PageSizeReflesh has just filled the list, so it is emptied before being filled again.
+        ICB_Paper.Items.Clear()
         For Each vPaper In vPrtDoc.PrinterSettings.PaperSizes
             ICB_Paper.Items.Add(vPaper.PaperName)
 
@@ -172,7 +174,7 @@ Public Class SettingForm
             ICB_Paper.Items.Add(vPaper.PaperName)
 
             ' Keep the current paper when the newly chosen printer offers the same name. Otherwise
-            ' fall back to its first A4 entry.
+            ' fall back to its first A4 entry, and without one to the printer's default paper.
             If vPaper.PaperName = tmpPaperSize Then
                 vPaperSize = vPaper
                 tmpPaperSize = vPaper.PaperName
@@ -188,6 +190,7 @@ Public Class SettingForm
                     Exit For
                 End If
             Next
+            If IsNothing(vPaperSize) Then tmpPaperSize = vPrtDoc.DefaultPageSettings.PaperSize.PaperName
         End If
 
         ICB_Paper.SelectedItem = tmpPaperSize

@@ -15,10 +15,10 @@ Public Class SplashForm
 
         Dim scr As Screen = Screen.FromControl(Me)
 
-        ' The loop reuses scr. With no match it ends on the last screen, so the FromControl value
-        ' is never used.
-        For Each scr In Screen.AllScreens
-            If scr.DeviceName = AldatiaFSSystem.LastDisplay Then
+        ' The saved display is used when it is connected; otherwise the FromControl screen stays.
+        For Each s As Screen In Screen.AllScreens
+            If s.DeviceName = AldatiaFSSystem.LastDisplay Then
+                scr = s
                 Exit For
             End If
         Next

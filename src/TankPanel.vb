@@ -10,7 +10,7 @@ Public Class TankPanel
         Dim rect As Size = New Size(Me.ClientSize.Width, Me.ClientSize.Height)
         ' Reshaping on every paint keeps the outline matched to the current client size after
         ' resizing.
-        p = zenneria.ModifierControl(12, rect)
+        p = zenneria.ModifierControl(pr, rect)
         Me.Region = New [Region](p)
         MyBase.OnPaint(pevent)
     End Sub

@@ -18,7 +18,7 @@ Public Class TankSetForm
             Dim cp As CreateParams = MyBase.CreateParams
             'WS_EX_COMPOSITED を追加する（WS_EX_COMPOSITEDは子コントロールへの再描画を抑制する）
             cp.ExStyle = cp.ExStyle Or &H2000000
-            cp.ClassStyle = &H20000 ''CS_DROPSHADOW = &H20000  CS_NOCLOSE = &H200
+            cp.ClassStyle = cp.ClassStyle Or &H20000 ''CS_DROPSHADOW = &H20000  CS_NOCLOSE = &H200
             Return cp
         End Get
     End Property

@@ -18,7 +18,7 @@ Public Class VersionForm
         Get
             Const CS_DROPSHADOW As Integer = &H20000
             Dim cp As CreateParams = MyBase.CreateParams
-            cp.ClassStyle = CS_DROPSHADOW
+            cp.ClassStyle = cp.ClassStyle Or CS_DROPSHADOW
             Return cp
         End Get
     End Property

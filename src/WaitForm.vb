@@ -43,7 +43,7 @@ Public Class WaitForm
         Get
             Dim cp As CreateParams = MyBase.CreateParams
             ' &H20000 is CS_DROPSHADOW, which gives the borderless form a shadow.
-            cp.ClassStyle = &H20000
+            cp.ClassStyle = cp.ClassStyle Or &H20000
             Return cp
         End Get
     End Property

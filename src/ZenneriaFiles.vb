@@ -904,6 +904,7 @@ Module ZenneriaFiles
 
             Dim numberingFormats1 As NumberingFormats = New NumberingFormats()
 
+            ' Every cell format refers to the one cell style format, index 0.
             Dim cellFormats1 As CellFormats = New CellFormats()
 
             ' <Index 0 /> 
@@ -920,7 +921,7 @@ Module ZenneriaFiles
         .FontId = 0,
         .FillId = 0,
         .BorderId = 2,
-        .FormatId = 1
+        .FormatId = 0
     })
             ' <Index 2 />
             cellFormats1.Append(New CellFormat() With {
@@ -928,7 +929,7 @@ Module ZenneriaFiles
         .FontId = 1,
         .FillId = 2,
         .BorderId = 2,
-        .FormatId = 2,
+        .FormatId = 0,
         .Alignment = New Alignment() With {
         .Horizontal = HorizontalAlignmentValues.Center
 }
@@ -939,7 +940,7 @@ Module ZenneriaFiles
         .FontId = 2,
         .FillId = 3,
         .BorderId = 2,
-        .FormatId = 3
+        .FormatId = 0
     })
             '----------------------------------------------------------'
             ' <Index 4 />
@@ -948,7 +949,7 @@ Module ZenneriaFiles
         .FontId = 0,
         .FillId = 0,
         .BorderId = 2,
-        .FormatId = 4,
+        .FormatId = 0,
         .Alignment = New Alignment() With {
         .Horizontal = HorizontalAlignmentValues.Center
 }
@@ -959,7 +960,7 @@ Module ZenneriaFiles
         .FontId = 0,
         .FillId = 0,
         .BorderId = 2,
-        .FormatId = 5,
+        .FormatId = 0,
         .Alignment = New Alignment() With {
         .Horizontal = HorizontalAlignmentValues.Right
 }
@@ -970,7 +971,7 @@ Module ZenneriaFiles
         .FontId = 0,
         .FillId = 0,
         .BorderId = 2,
-        .FormatId = 6,
+        .FormatId = 0,
         .Alignment = New Alignment() With {
         .Horizontal = HorizontalAlignmentValues.Left}
         })

@@ -79,8 +79,9 @@ Friend Module ZenneriaPrint
     Public Function GetHeaderHeight() As Integer
         ' Builds the same bold font as HeaderPrint, sized PrtArea.Width / 30 (20 for a width of
         ' 600). Change both together or the height no longer matches the printed header.
-        Dim fntHead As New Font(PrtCurFont.Name, CSng(PrtArea.Width / 30), FontStyle.Bold)
-        Return CInt(PrtRect.Top + fntHead.Height * 1.1 + PrtCurFont.Height * 1.5)
+        Using fntHead As New Font(PrtCurFont.Name, CSng(PrtArea.Width / 30), FontStyle.Bold)
+            Return CInt(PrtRect.Top + fntHead.Height * 1.1 + PrtCurFont.Height * 1.5)
+        End Using
     End Function
     '共通のヘッダーを描画する
     Public Sub HeaderPrint(ByVal e As Printing.PrintPageEventArgs)

@@ -46,7 +46,7 @@ Public Class aldatiaTextBox
             Return m_Font
         End Get
         Set(value As Object)
-            m_Font = Me.Font
+            m_Font = value
         End Set
     End Property
 
@@ -87,7 +87,7 @@ Public Class aldatiaTextBox
     ''' </summary>
     <Category("表示"), _
     Description("エディット コントロールに対してどのようにテキストを垂直方向に配置するかを示します。"), _
-    DefaultValue(VerticalAlignment.Top), _
+    DefaultValue(VerticalAlignment.Center), _
     DesignerSerializationVisibility(DesignerSerializationVisibility.Visible), _
     Browsable(True)> _
     Public Property TextVarticalAlign() As VerticalAlignment
@@ -154,8 +154,8 @@ Public Class aldatiaTextBox
 
     Private Sub aldatiaTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MyBase.KeyPress
 
-        ' Enter is dropped here even when Multiline is True.
-        If CStr(e.KeyChar) = vbCr Then
+        ' Enter is dropped here unless Multiline is True.
+        If CStr(e.KeyChar) = vbCr AndAlso m_Multiline = False Then
 
             e.Handled = True
 
@@ -209,7 +209,7 @@ Public Class aldatiaTextBox
 
                 If m_Multiline = False Then
 
-                    Dim str As String = CStr(Clipboard.GetDataObject().GetData(DataFormats.Text))
+                    Dim str As String = CStr(Clipboard.GetDataObject()?.GetData(DataFormats.Text))
 
                     If (str IsNot Nothing) Then
 
@@ -290,7 +290,10 @@ Public Class aldatiaTextBox
 
             End If
 
-            Dim sf As SizeF = CreateGraphics().MeasureString(str, Me.Font, Me.ClientSize.Width)
+            Dim sf As SizeF
+            Using g As Graphics = CreateGraphics()
+                sf = g.MeasureString(str, Me.Font, Me.ClientSize.Width)
+            End Using
 
             Dim FOR_LINE As Integer = 16
 

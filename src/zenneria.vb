@@ -177,6 +177,7 @@ Module zenneria
                 g.FillRectangle(b, New Rectangle(xP2, yP2, xS2, yS2))
                 'リソースを解放する
                 p.Dispose()
+                b.Dispose()
                 g.Dispose()
                 'PictureBox1に表示する
                 o.Image = canvas
@@ -290,15 +291,21 @@ Module zenneria
         Dim g As Graphics = Graphics.FromImage(NewImage)
         Dim Matrix As New System.Drawing.Drawing2D.Matrix
 
-        g.FillRectangle(New SolidBrush(BackColor), NewImage.GetBounds(GraphicsUnit.Pixel))
-        Matrix.Translate(CSng((Image.Width - NewWidth) / 2 + hl), _
-                         (Image.Height - NewHeight) / 2)
+        Using b As New SolidBrush(BackColor)
+            g.FillRectangle(b, NewImage.GetBounds(GraphicsUnit.Pixel))
+        End Using
+        ' Turned about the origin, the bottom-left corner lands hl to the left and the top-left
+        ' corner stays on the top edge, so a shift of hl to the right fits the bounding box.
+        Matrix.Translate(hl, 0)
         ' Matrix.Rotate prepends by default, so each point is turned about the origin first and
         ' then shifted by the Translate above.
         Matrix.Rotate(CSng(Degree))
 
         g.Transform = Matrix
         g.DrawImage(Image, New Point(0, 0))
+        g.Dispose()
+        Matrix.Dispose()
+        Image.Dispose()
 
         Return (NewImage)
     End Function

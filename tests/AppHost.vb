@@ -107,9 +107,28 @@ Partial Class AppHost
         Act(Sub() Raise(ctrl, onMethod, args))
     End Sub
 
-    ''' <summary>Waits for the program's notice window, confirms it and returns its message.</summary>
+    ''' <summary>
+    ''' Waits for the program's notice window, confirms it and returns its message. A thread shows
+    ''' its notices in one window, so the message is read, and Yes clicked once, on that thread
+    ''' while the window is shown: a notice being closed is not taken for the next one.
+    ''' </summary>
     Public Shared Function Attention(Optional seconds As Integer = 30) As String
-        Return Answer(Of AttentionForm)(Sub(f) f.btn_Yes.PerformClick(), seconds).Message
+        Dim msg As String = Nothing
+        Dim pending As IAsyncResult = Nothing
+        WaitFor(Function()
+                    Dim f = Application.OpenForms.OfType(Of AttentionForm).FirstOrDefault(Function(x) x.Visible)
+                    If f IsNot Nothing AndAlso (pending Is Nothing OrElse pending.IsCompleted) Then
+                        pending = f.BeginInvoke(Sub()
+                                                    If f.Visible AndAlso msg Is Nothing Then
+                                                        msg = f.Message
+                                                        f.btn_Yes.PerformClick()
+                                                    End If
+                                                End Sub)
+                        pending.AsyncWaitHandle.WaitOne(2000)
+                    End If
+                    Return msg IsNot Nothing
+                End Function, seconds)
+        Return msg
     End Function
 
     ''' <summary>Waits until the program's wait window has closed.</summary>

@@ -120,6 +120,11 @@ Public Class DataPageTests
 
     Shared Sub Export()
         Dim dir = Environment.CurrentDirectory
+        ' The newest record gets a lower alarm below one.
+        Dim mem = MonitorJobTests.MemoryFile(), lines = File.ReadAllLines(mem), fields = lines(0).Split(","c)
+        fields(5) = " 0.40"
+        lines(0) = String.Join(",", fields)
+        File.WriteAllLines(mem, lines)
         Using app As New AppHost(dir)
             Dim m = app.Form
             Dim saveAs = Sub(name As String)
@@ -141,7 +146,7 @@ Public Class DataPageTests
             Assert.Equal("CSVファイルをエクスポートしました。", AppHost.Attention())
             Dim csv = File.ReadAllLines(Path.Combine(dir, "sel.csv"), Encoding.GetEncoding("shift_jis"))
             Assert.Equal("測定日時,spot,測定モード,残留塩素濃度,水温,下限警報,校正日時", csv(0))
-            Assert.Equal({"50.50 OFF", "UNDER OFF", "OVER OFF", "10.00 15.00"}, csv.Skip(1).Select(Function(l) l.Split(","c)(3) & " " & l.Split(","c)(5)))
+            Assert.Equal({"50.50 0.40", "UNDER OFF", "OVER OFF", "10.00 15.00"}, csv.Skip(1).Select(Function(l) l.Split(","c)(3) & " " & l.Split(","c)(5)))
 
             m.BeginInvoke(Sub() m.Tsm_Export.PerformClick())
             saveAs("all.xlsx")
@@ -149,7 +154,7 @@ Public Class DataPageTests
             Using wb As New ClosedXML.Excel.XLWorkbook(Path.Combine(dir, "all.xlsx"))
                 Dim sh = wb.Worksheet(1)
                 Assert.Equal(16, sh.LastRowUsed().RowNumber())
-                Assert.Equal({"UNDER OFF", "OVER OFF", "10 15"}, {9, 10, 16}.Select(Function(r) sh.Cell(r, 4).Value.ToString() & " " & sh.Cell(r, 6).Value.ToString()))
+                Assert.Equal({"50.5 0.4", "UNDER OFF", "OVER OFF", "10 15"}, {2, 9, 10, 16}.Select(Function(r) sh.Cell(r, 4).Value.ToString() & " " & sh.Cell(r, 6).Value.ToString()))
             End Using
         End Using
     End Sub
@@ -170,6 +175,13 @@ Public Class DataPageTests
             Dim pv = AppHost.Answer(Of PrintPreviewDialog)(Sub(f) AppHost.Raise(f, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 9, 9, -120)))
             AppHost.WaitFor(Function() ZenneriaPrint.PrtDataTable IsNot Nothing AndAlso ZenneriaPrint.PrtDataTable.Rows.Count = 15, 10)
             Assert.Equal({"1", "PR-viewer", "ZENNERIA PR Series"}, {CStr(ZenneriaPrint.PrtPageMax), ZenneriaPrint.PrtTitle, ZenneriaPrint.PrtMonName})
+            ' Two pages side by side show more than the one page there is: the wheel stays on page 1.
+            Threading.Thread.Sleep(200)
+            pv.Invoke(Sub()
+                          pv.PrintPreviewControl.Columns = 2
+                          AppHost.Raise(pv, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 9, 9, -120))
+                      End Sub)
+            Assert.Equal(0, pv.PrintPreviewControl.StartPage)
             pv.Invoke(Sub() pv.Close())
             ' The menu path clears the selection once its preview has closed.
             AppHost.WaitFor(Function() m.DataGridView2.SelectedRows.Count = 0, 10)

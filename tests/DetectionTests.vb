@@ -33,6 +33,44 @@ Public Class DetectionTests
     End Sub
 
     <Fact>
+    Public Sub RegistrationThatFailsEndsItsWaitAndRegistersWhenTriedAgain()
+        Environment.CurrentDirectory = AppHost.NewDir()
+        Fresh.Run(AddressOf FailedRegistration)
+    End Sub
+
+    Shared Sub FailedRegistration()
+        Dim dir = Environment.CurrentDirectory
+        Dim cfg = Path.Combine(dir, "SYSTEM", Monitor.MFG & ".config")
+        Dim mon As New Monitor(dir)
+        Dim register = Sub(app As AppHost, errorShown As String)
+                           Assert.StartsWith("新しいモニタが接続されました。", AppHost.Attention())
+                           If errorShown IsNot Nothing Then Assert.Equal(errorShown, AppHost.Attention())
+                           app.WaitIdle()
+                           app.WaitDone()
+                       End Sub
+        Using app As New AppHost(dir, idle:=False)
+            ' The monitor leaves its communication mode while the new-monitor notice is open.
+            AppHost.WaitFor(Function() Application.OpenForms.OfType(Of AttentionForm).Any(Function(f) f.Visible), 30)
+            mon.SetBusy(True)
+            register(app, MonitorJobTests.BusyMessage)
+            Assert.False(File.Exists(cfg))
+
+            ' A folder in the config file's place: the failed write is shown and the wait ends.
+            mon.SetBusy(False)
+            Directory.CreateDirectory(cfg)
+            app.Ui(Sub() app.Form.Btn_Reload.PerformClick())
+            register(app, "システムエラーです。アプリを再起動してください。")
+
+            Directory.Delete(cfg)
+            app.Ui(Sub() app.Form.Btn_Reload.PerformClick())
+            register(app, Nothing)
+            Assert.True(File.Exists(cfg))
+            Assert.Equal("COM7", zenneria.Dev_Info(0).dv_port)
+        End Using
+        mon.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub UsbNameKeepsPortAndMfgOfListedMonitorAndGivesNothingWithoutMonitor()
         Dim dir = AppHost.NewDir()
         Environment.CurrentDirectory = dir

@@ -15,8 +15,10 @@ Public Class MenuTests
         Dim out = Path.Combine(Environment.CurrentDirectory, "out")
         Using app As New AppHost(Environment.CurrentDirectory)
             Dim m = app.Form
+            Dim papers As List(Of String) = Nothing
             m.BeginInvoke(Sub() m.Tsm_Config.PerformClick())
             Dim sf = AppHost.Answer(Of SettingForm)(Sub(f)
+                                                        papers = f.ICB_Paper.Items.Cast(Of String).ToList()
                                                         f.ICB_ExpForm.SelectedIndex = 1
                                                         f.ICB_PrtName.SelectedItem = "PDF"
                                                         f.ICB_Paper.SelectedItem = "A5"
@@ -35,7 +37,10 @@ Public Class MenuTests
                           fb.Controls.OfType(Of Button).Single(Function(b) b.Text = "OK").PerformClick()
                       End Sub)
             sf.Invoke(Sub() sf.Btn_OK.PerformClick())
-            AppHost.WaitFor(Function() Not sf.Visible, 10)
+            ' The menu's handler has ended once its shade is closed; the next click must not run inside it.
+            AppHost.WaitFor(Function() Not sf.Visible AndAlso Not Application.OpenForms.OfType(Of MainFormShade).Any(), 10)
+            Assert.Contains("A5", papers)
+            Assert.Equal(papers.Distinct(), papers)
 
             m.BeginInvoke(Sub() m.Tsm_Config.PerformClick())
             AppHost.Answer(Of SettingForm)(Sub(f)
@@ -118,8 +123,16 @@ Public Class MenuTests
             Assert.Equal("{X=160,Y=116,Width=1280,Height=768} 0", bounds())
             drag(-50, 30)
             Assert.Equal("{X=110,Y=146,Width=1280,Height=768} 0", bounds())
+            ' A press below the top strip does not drag the window.
+            app.Ui(Sub()
+                       AppHost.Raise(m, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 300, 100, 0))
+                       AppHost.Raise(m, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 350, 130, 0))
+                   End Sub)
+            Assert.Equal("{X=110,Y=146,Width=1280,Height=768} 0", bounds())
             app.Ui(Sub() m.Btn_Max.PerformClick())
             Assert.Equal("{X=-8,Y=0,Width=1616,Height=1008} 2", bounds())
+            ' A click on the maximised window keeps the bounds to restore to.
+            app.Ui(Sub() AppHost.Raise(m, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 300, 10, 0)))
             app.Ui(Sub() m.Btn_Max.PerformClick())
             Assert.Equal("{X=110,Y=146,Width=1280,Height=768} 0", bounds())
             ' Without a window manager nothing iconifies the window; the size change that

@@ -40,6 +40,32 @@ Public Class MonitorJobTests
         End Using
     End Sub
 
+    Public Const BusyMessage As String = "通信可能なモードにして、" & vbCrLf & "モニタを接続しなおして下さい。"
+
+    <Fact>
+    Public Sub ReceiveFromABusyMonitorSaysSoAndTheMonitorConnectsAgainOnReload()
+        Environment.CurrentDirectory = AppHost.NewDir()
+        Fresh.Run(AddressOf ReceiveBusy)
+    End Sub
+
+    Shared Sub ReceiveBusy()
+        Dim mon As Monitor = Nothing
+        Using app = AppHost.WithMonitor(mon)
+            mon.SetBusy(True)
+            app.Fire(app.Form.Pb_rx_btn, "OnMouseDown")
+            Assert.Equal(BusyMessage, AppHost.Attention(60))
+            app.WaitDone()
+            Assert.Equal("", zenneria.Dev_Info(0).dv_port)
+            mon.SetBusy(False)
+            app.Ui(Sub() app.Form.Btn_Reload.PerformClick())
+            app.WaitIdle()
+            Assert.Equal("COM7", zenneria.Dev_Info(0).dv_port)
+            Receive(app)
+            Assert.Equal(15, File.ReadAllLines(MemoryFile()).Length)
+        End Using
+        mon.Dispose()
+    End Sub
+
     <Fact>
     Public Sub ReceivedRecordsKeepOverAndUnderFlagLowAlarmsAndCutToTheModeDecimals()
         Environment.CurrentDirectory = AppHost.NewDir()
