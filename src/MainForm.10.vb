@@ -519,10 +519,12 @@ Partial Public Class MainForm
                 .StartPosition = FormStartPosition.Manual
                 .Show()
 
-                ' This loop runs until ThreadEnable is false and keeps the calling thread busy
-                ' repainting the wait form the whole time.
+                ' This loop runs until ThreadEnable is false and repaints the wait form every 50 ms.
+                ' Without the pause the paints follow each other so closely that the UI thread,
+                ' handling an expose of this form, meets one mid-way, which stops it under Mono.
                 Do While zenneria.ThreadEnable = True
                     WaitForm.Refresh()
+                    Threading.Thread.Sleep(50)
                 Loop
             End With
             InvokeGetParam()
