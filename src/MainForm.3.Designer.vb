@@ -2,23 +2,23 @@ Partial Class MainForm
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents Pm2_lb_T5No As Label
-    Friend WithEvents Pm2_tb_T5Und As iwkTextBox
+    Friend WithEvents Pm2_tb_T5Und As aldatiaTextBox
     Friend WithEvents Pm2_lb_T5mg As DisTextBox
-    Friend WithEvents Pm2_cmb_T5cal As iwkComboBox
+    Friend WithEvents Pm2_cmb_T5cal As aldatiaComboBox
     Friend WithEvents Pm2_lb_T5la As DisTextBox
     Friend WithEvents Pm2_lb_T5cal As DisTextBox
     Friend WithEvents Pm2_pb_T5img As PictureBox
     Friend WithEvents Pm2_lb_T5mode As DisTextBox
-    Friend WithEvents Pm2_cmb_T5mode As iwkComboBox
+    Friend WithEvents Pm2_cmb_T5mode As aldatiaComboBox
     Friend WithEvents Pm2_lb_T4No As Label
-    Friend WithEvents Pm2_tb_T4Und As iwkTextBox
+    Friend WithEvents Pm2_tb_T4Und As aldatiaTextBox
     Friend WithEvents Pm2_lb_T4mg As DisTextBox
-    Friend WithEvents Pm2_cmb_T4cal As iwkComboBox
+    Friend WithEvents Pm2_cmb_T4cal As aldatiaComboBox
     Friend WithEvents Pm2_lb_T4la As DisTextBox
     Friend WithEvents Pm2_lb_T4cal As DisTextBox
     Friend WithEvents Pm2_pb_T4img As PictureBox
     Friend WithEvents Pm2_lb_T4mode As DisTextBox
-    Friend WithEvents Pm2_cmb_T4mode As iwkComboBox
+    Friend WithEvents Pm2_cmb_T4mode As aldatiaComboBox
     Friend WithEvents Pm2_lb_T3No As Label
     Friend WithEvents Pm2_pb_T3img As PictureBox
     Friend WithEvents Pm2_pn_Tank3 As RoundPanel
@@ -34,17 +34,17 @@ Partial Class MainForm
     Friend WithEvents Pm2_lb_Otimeon As DisTextBox
     Friend WithEvents Pm2_btn_Otime As Button
     Friend WithEvents Pm2_lb_Obl As DisTextBox
-    Friend WithEvents Pm2_cmb_Oapoff As iwkComboBox
-    Friend WithEvents Pm2_cmb_Obl As iwkComboBox
+    Friend WithEvents Pm2_cmb_Oapoff As aldatiaComboBox
+    Friend WithEvents Pm2_cmb_Obl As aldatiaComboBox
     Friend WithEvents Pm2_lb_Oapoff As DisTextBox
     Friend WithEvents Pm2_btn_OAllcls As Button
     Friend WithEvents Pm2_btn_OAllini As Button
     Friend WithEvents Pm2_btn_T1copy As Button
-    Friend WithEvents Pm2_tb_T1Und As iwkTextBox
-    Friend WithEvents Pm2_tb_T2Und As iwkTextBox
+    Friend WithEvents Pm2_tb_T1Und As aldatiaTextBox
+    Friend WithEvents Pm2_tb_T2Und As aldatiaTextBox
     Friend WithEvents Pm2_btn_T2copy As Button
     Friend WithEvents Pm2_lb_T2mg As DisTextBox
-    Friend WithEvents Pm2_cmb_T2cal As iwkComboBox
+    Friend WithEvents Pm2_cmb_T2cal As aldatiaComboBox
     Friend WithEvents Pm2_lb_T2mode As DisTextBox
-    Friend WithEvents Pm2_cmb_T2mode As iwkComboBox
+    Friend WithEvents Pm2_cmb_T2mode As aldatiaComboBox
 End Class

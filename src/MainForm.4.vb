@@ -57,8 +57,8 @@ Partial Public Class MainForm
                 ' boxes; otherwise every field becomes a disabled text box.
                 If ConnectedEnable And Dev_Info(devindex).dv_port <> "" Then
                     For i = 1 To 5
-                        Dim cbmode As New iwkComboBox
-                        Dim cbCal As New iwkComboBox
+                        Dim cbmode As New aldatiaComboBox
+                        Dim cbCal As New aldatiaComboBox
                         pnName = "pm2_pn_Tank" + i.ToString
                         ' ControlCollection lookups by key compare names without regard to case,
                         ' so "pm2_pn_Tank1" finds a control named Pm2_pn_Tank1. A name that is not
@@ -86,18 +86,18 @@ Partial Public Class MainForm
                         ' A text box here means the tank is still in read-only form. It is swapped
                         ' for a combo box with the same name, position, size, colours, font and
                         ' tab order. An existing combo box only has its value refreshed.
-                        If TypeOf (obj(1)) Is iwkTextBox Then
-                            copyprop(0).Location = CType(obj(1), iwkTextBox).Location
-                            copyprop(0).Size = CType(obj(1), iwkTextBox).Size
-                            copyprop(0).ForeColor = CType(obj(1), iwkTextBox).ForeColor
-                            copyprop(0).BackColor = CType(obj(1), iwkTextBox).BackColor
-                            copyprop(0).Font = CType(obj(1), iwkTextBox).Font
-                            copyprop(0).Enabled = CType(obj(1), iwkTextBox).Enabled
-                            copyprop(0).TabIndex = CType(obj(1), iwkTextBox).TabIndex
+                        If TypeOf (obj(1)) Is aldatiaTextBox Then
+                            copyprop(0).Location = CType(obj(1), aldatiaTextBox).Location
+                            copyprop(0).Size = CType(obj(1), aldatiaTextBox).Size
+                            copyprop(0).ForeColor = CType(obj(1), aldatiaTextBox).ForeColor
+                            copyprop(0).BackColor = CType(obj(1), aldatiaTextBox).BackColor
+                            copyprop(0).Font = CType(obj(1), aldatiaTextBox).Font
+                            copyprop(0).Enabled = CType(obj(1), aldatiaTextBox).Enabled
+                            copyprop(0).TabIndex = CType(obj(1), aldatiaTextBox).TabIndex
                             ' This removes every control with this name, so no duplicate is left
                             ' for the Name lookups below to find instead of the new combo box.
-                            While IsNothing(CType(p.Controls(pnmode(i)), iwkTextBox)) = False
-                                p.Controls.Remove(CType(p.Controls(pnmode(i)), iwkTextBox))
+                            While IsNothing(CType(p.Controls(pnmode(i)), aldatiaTextBox)) = False
+                                p.Controls.Remove(CType(p.Controls(pnmode(i)), aldatiaTextBox))
                             End While
                             cbmode.Name = pnmode(i)
                             cbmode.ForeColor = copyprop(0).ForeColor
@@ -120,51 +120,51 @@ Partial Public Class MainForm
                             cbmode.Enabled = True
                             ' The new combo box takes the removed text box's Name, which this
                             ' check and all later lookups rely on.
-                            While IsNothing(CType(p.Controls(pnmode(i)), iwkComboBox)) = True
+                            While IsNothing(CType(p.Controls(pnmode(i)), aldatiaComboBox)) = True
                                 p.Controls.Add(cbmode)
                             End While
                             ' SelectedValue is set only after the combo box is added to p. A
                             ' data-bound ComboBox fills its items from DataSource only once it has
                             ' a BindingContext from its parent. Tank i reads TankCfg(i - 1), so
                             ' tank 1 uses TankCfg(0).
-                            CType(p.Controls(pnmode(i)), iwkComboBox).SelectedValue = Dev_Cfg.TankCfg(i - 1).mMode
+                            CType(p.Controls(pnmode(i)), aldatiaComboBox).SelectedValue = Dev_Cfg.TankCfg(i - 1).mMode
                             ' Handlers are attached after the initial SelectedValue, so loading
                             ' the device value does not run the SelectedIndexChanged handlers.
                             ' Each swap creates a new instance, so they are attached again on
                             ' every swap.
                             Select Case i
                                 Case 1
-                                    AddHandler CType(p.Controls(pnmode(i)), iwkComboBox).DropDown, AddressOf Pm2_cmb_T1mode_DropDown
-                                    AddHandler CType(p.Controls(pnmode(i)), iwkComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_T1mode_SelectedIndexChanged
+                                    AddHandler CType(p.Controls(pnmode(i)), aldatiaComboBox).DropDown, AddressOf Pm2_cmb_T1mode_DropDown
+                                    AddHandler CType(p.Controls(pnmode(i)), aldatiaComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_T1mode_SelectedIndexChanged
                                 Case 2
-                                    AddHandler CType(p.Controls(pnmode(i)), iwkComboBox).DropDown, AddressOf Pm2_cmb_T2mode_DropDown
-                                    AddHandler CType(p.Controls(pnmode(i)), iwkComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_T2mode_SelectedIndexChanged
+                                    AddHandler CType(p.Controls(pnmode(i)), aldatiaComboBox).DropDown, AddressOf Pm2_cmb_T2mode_DropDown
+                                    AddHandler CType(p.Controls(pnmode(i)), aldatiaComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_T2mode_SelectedIndexChanged
                                 Case 3
-                                    AddHandler CType(p.Controls(pnmode(i)), iwkComboBox).DropDown, AddressOf Pm2_cmb_T3mode_DropDown
-                                    AddHandler CType(p.Controls(pnmode(i)), iwkComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_T3mode_SelectedIndexChanged
+                                    AddHandler CType(p.Controls(pnmode(i)), aldatiaComboBox).DropDown, AddressOf Pm2_cmb_T3mode_DropDown
+                                    AddHandler CType(p.Controls(pnmode(i)), aldatiaComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_T3mode_SelectedIndexChanged
                                 Case 4
-                                    AddHandler CType(p.Controls(pnmode(i)), iwkComboBox).DropDown, AddressOf Pm2_cmb_T4mode_DropDown
-                                    AddHandler CType(p.Controls(pnmode(i)), iwkComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_T4mode_SelectedIndexChanged
+                                    AddHandler CType(p.Controls(pnmode(i)), aldatiaComboBox).DropDown, AddressOf Pm2_cmb_T4mode_DropDown
+                                    AddHandler CType(p.Controls(pnmode(i)), aldatiaComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_T4mode_SelectedIndexChanged
                                 Case 5
-                                    AddHandler CType(p.Controls(pnmode(i)), iwkComboBox).DropDown, AddressOf Pm2_cmb_T5mode_DropDown
-                                    AddHandler CType(p.Controls(pnmode(i)), iwkComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_T5mode_SelectedIndexChanged
+                                    AddHandler CType(p.Controls(pnmode(i)), aldatiaComboBox).DropDown, AddressOf Pm2_cmb_T5mode_DropDown
+                                    AddHandler CType(p.Controls(pnmode(i)), aldatiaComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_T5mode_SelectedIndexChanged
                             End Select
                         Else
                             ' This is already a combo box from an earlier call, and its handlers
                             ' were attached then, so only the value is refreshed. Adding the
                             ' handlers again would run them twice per event.
-                            CType(obj(1), iwkComboBox).SelectedValue = Dev_Cfg.TankCfg(i - 1).mMode
+                            CType(obj(1), aldatiaComboBox).SelectedValue = Dev_Cfg.TankCfg(i - 1).mMode
                         End If
-                        If TypeOf (obj(2)) Is iwkTextBox Then
-                            copyprop(1).Location = CType(obj(2), iwkTextBox).Location
-                            copyprop(1).Size = CType(obj(2), iwkTextBox).Size
-                            copyprop(1).ForeColor = CType(obj(2), iwkTextBox).ForeColor
-                            copyprop(1).BackColor = CType(obj(2), iwkTextBox).BackColor
-                            copyprop(1).Font = CType(obj(2), iwkTextBox).Font
-                            copyprop(1).TabIndex = CType(obj(2), iwkTextBox).TabIndex
-                            copyprop(1).Enabled = CType(obj(2), iwkTextBox).Enabled
-                            While IsNothing(CType(p.Controls(pncal(i)), iwkTextBox)) = False
-                                p.Controls.Remove(CType(p.Controls(pncal(i)), iwkTextBox))
+                        If TypeOf (obj(2)) Is aldatiaTextBox Then
+                            copyprop(1).Location = CType(obj(2), aldatiaTextBox).Location
+                            copyprop(1).Size = CType(obj(2), aldatiaTextBox).Size
+                            copyprop(1).ForeColor = CType(obj(2), aldatiaTextBox).ForeColor
+                            copyprop(1).BackColor = CType(obj(2), aldatiaTextBox).BackColor
+                            copyprop(1).Font = CType(obj(2), aldatiaTextBox).Font
+                            copyprop(1).TabIndex = CType(obj(2), aldatiaTextBox).TabIndex
+                            copyprop(1).Enabled = CType(obj(2), aldatiaTextBox).Enabled
+                            While IsNothing(CType(p.Controls(pncal(i)), aldatiaTextBox)) = False
+                                p.Controls.Remove(CType(p.Controls(pncal(i)), aldatiaTextBox))
                             End While
                             cbCal.Name = pncal(i)
                             cbCal.ForeColor = copyprop(1).ForeColor
@@ -181,33 +181,33 @@ Partial Public Class MainForm
                             cbCal.Size = copyprop(1).Size
                             cbCal.TabIndex = copyprop(1).TabIndex
                             cbCal.Enabled = True
-                            While IsNothing(CType(p.Controls(pncal(i)), iwkComboBox)) = True
+                            While IsNothing(CType(p.Controls(pncal(i)), aldatiaComboBox)) = True
                                 p.Controls.Add(cbCal)
                             End While
-                            CType(p.Controls(pncal(i)), iwkComboBox).SelectedValue = Dev_Cfg.TankCfg(i - 1).cMode
+                            CType(p.Controls(pncal(i)), aldatiaComboBox).SelectedValue = Dev_Cfg.TankCfg(i - 1).cMode
                             Select Case i
                                 Case 1
-                                    AddHandler CType(p.Controls(pncal(i)), iwkComboBox).DropDown, AddressOf Pm2_cmb_T1cal_DropDown
-                                    AddHandler CType(p.Controls(pncal(i)), iwkComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_T1cal_SelectedIndexChanged
+                                    AddHandler CType(p.Controls(pncal(i)), aldatiaComboBox).DropDown, AddressOf Pm2_cmb_T1cal_DropDown
+                                    AddHandler CType(p.Controls(pncal(i)), aldatiaComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_T1cal_SelectedIndexChanged
                                 Case 2
-                                    AddHandler CType(p.Controls(pncal(i)), iwkComboBox).DropDown, AddressOf Pm2_cmb_T2cal_DropDown
-                                    AddHandler CType(p.Controls(pncal(i)), iwkComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_T2cal_SelectedIndexChanged
+                                    AddHandler CType(p.Controls(pncal(i)), aldatiaComboBox).DropDown, AddressOf Pm2_cmb_T2cal_DropDown
+                                    AddHandler CType(p.Controls(pncal(i)), aldatiaComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_T2cal_SelectedIndexChanged
                                 Case 3
-                                    AddHandler CType(p.Controls(pncal(i)), iwkComboBox).DropDown, AddressOf Pm2_cmb_T3cal_DropDown
-                                    AddHandler CType(p.Controls(pncal(i)), iwkComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_T3cal_SelectedIndexChanged
+                                    AddHandler CType(p.Controls(pncal(i)), aldatiaComboBox).DropDown, AddressOf Pm2_cmb_T3cal_DropDown
+                                    AddHandler CType(p.Controls(pncal(i)), aldatiaComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_T3cal_SelectedIndexChanged
                                 Case 4
-                                    AddHandler CType(p.Controls(pncal(i)), iwkComboBox).DropDown, AddressOf Pm2_cmb_T4cal_DropDown
-                                    AddHandler CType(p.Controls(pncal(i)), iwkComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_T4cal_SelectedIndexChanged
+                                    AddHandler CType(p.Controls(pncal(i)), aldatiaComboBox).DropDown, AddressOf Pm2_cmb_T4cal_DropDown
+                                    AddHandler CType(p.Controls(pncal(i)), aldatiaComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_T4cal_SelectedIndexChanged
                                 Case 5
-                                    AddHandler CType(p.Controls(pncal(i)), iwkComboBox).DropDown, AddressOf Pm2_cmb_T5cal_DropDown
-                                    AddHandler CType(p.Controls(pncal(i)), iwkComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_T5cal_SelectedIndexChanged
+                                    AddHandler CType(p.Controls(pncal(i)), aldatiaComboBox).DropDown, AddressOf Pm2_cmb_T5cal_DropDown
+                                    AddHandler CType(p.Controls(pncal(i)), aldatiaComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_T5cal_SelectedIndexChanged
                             End Select
                         Else
-                            CType(obj(2), iwkComboBox).SelectedValue = Dev_Cfg.TankCfg(i - 1).cMode
+                            CType(obj(2), aldatiaComboBox).SelectedValue = Dev_Cfg.TankCfg(i - 1).cMode
                         End If
                         ' The unit text box and copy button are enabled only in the connected
                         ' state and are disabled again in the read-only branch.
-                        CType(obj(3), iwkTextBox).Enabled = True
+                        CType(obj(3), aldatiaTextBox).Enabled = True
                         CType(obj(4), Button).Enabled = True
                     Next
 
@@ -223,22 +223,22 @@ Partial Public Class MainForm
                     obj(4) = RoundPanel1.Controls("pm2_cmb_Otank")
 
                     For i = 1 To 4
-                        Dim cb As New iwkComboBox
-                        If TypeOf (obj(i)) Is iwkTextBox Then
+                        Dim cb As New aldatiaComboBox
+                        If TypeOf (obj(i)) Is aldatiaTextBox Then
                             ' The replacement takes its Name from the existing control rather than
                             ' from a literal, so it keeps that control's exact name.
-                            pnOtherstr(i) = CType(obj(i), iwkTextBox).Name
-                            copyprop(i).Location = CType(obj(i), iwkTextBox).Location
-                            copyprop(i).Size = CType(obj(i), iwkTextBox).Size
-                            copyprop(i).ForeColor = CType(obj(i), iwkTextBox).ForeColor
-                            copyprop(i).BackColor = CType(obj(i), iwkTextBox).BackColor
-                            copyprop(i).Font = CType(obj(i), iwkTextBox).Font
-                            copyprop(i).Text = CType(obj(i), iwkTextBox).Text
-                            copyprop(i).TabIndex = CType(obj(i), iwkTextBox).TabIndex
-                            copyprop(i).Enabled = CType(obj(i), iwkTextBox).Enabled
-                            RoundPanel1.Controls.Remove(CType(RoundPanel1.Controls(pnOtherstr(i)), iwkTextBox))
-                            While IsNothing(CType(RoundPanel1.Controls(pnOtherstr(i)), iwkTextBox)) = False
-                                RoundPanel1.Controls.Remove(CType(RoundPanel1.Controls(pnOtherstr(i)), iwkTextBox))
+                            pnOtherstr(i) = CType(obj(i), aldatiaTextBox).Name
+                            copyprop(i).Location = CType(obj(i), aldatiaTextBox).Location
+                            copyprop(i).Size = CType(obj(i), aldatiaTextBox).Size
+                            copyprop(i).ForeColor = CType(obj(i), aldatiaTextBox).ForeColor
+                            copyprop(i).BackColor = CType(obj(i), aldatiaTextBox).BackColor
+                            copyprop(i).Font = CType(obj(i), aldatiaTextBox).Font
+                            copyprop(i).Text = CType(obj(i), aldatiaTextBox).Text
+                            copyprop(i).TabIndex = CType(obj(i), aldatiaTextBox).TabIndex
+                            copyprop(i).Enabled = CType(obj(i), aldatiaTextBox).Enabled
+                            RoundPanel1.Controls.Remove(CType(RoundPanel1.Controls(pnOtherstr(i)), aldatiaTextBox))
+                            While IsNothing(CType(RoundPanel1.Controls(pnOtherstr(i)), aldatiaTextBox)) = False
+                                RoundPanel1.Controls.Remove(CType(RoundPanel1.Controls(pnOtherstr(i)), aldatiaTextBox))
                             End While
                             cb.Name = pnOtherstr(i)
                             cb.ForeColor = copyprop(i).ForeColor
@@ -273,38 +273,38 @@ Partial Public Class MainForm
                             cb.FlatStyle = FlatStyle.Flat
                             cb.TabIndex = copyprop(i).TabIndex
                             cb.Enabled = True
-                            While IsNothing(CType(RoundPanel1.Controls(pnOtherstr(i)), iwkComboBox)) = True
+                            While IsNothing(CType(RoundPanel1.Controls(pnOtherstr(i)), aldatiaComboBox)) = True
                                 RoundPanel1.Controls.Add(cb)
                             End While
                             Select Case i
                                 Case 1
-                                    CType(RoundPanel1.Controls(pnOtherstr(i)), iwkComboBox).SelectedValue = Dev_Info(devindex).dv_bz
-                                    AddHandler CType(RoundPanel1.Controls(pnOtherstr(i)), iwkComboBox).DropDown, AddressOf Pm2_cmb_Obz_DropDown
-                                    AddHandler CType(RoundPanel1.Controls(pnOtherstr(i)), iwkComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_Obz_SelectedIndexChanged
+                                    CType(RoundPanel1.Controls(pnOtherstr(i)), aldatiaComboBox).SelectedValue = Dev_Info(devindex).dv_bz
+                                    AddHandler CType(RoundPanel1.Controls(pnOtherstr(i)), aldatiaComboBox).DropDown, AddressOf Pm2_cmb_Obz_DropDown
+                                    AddHandler CType(RoundPanel1.Controls(pnOtherstr(i)), aldatiaComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_Obz_SelectedIndexChanged
 
                                 Case 2
-                                    CType(RoundPanel1.Controls(pnOtherstr(i)), iwkComboBox).SelectedValue = Dev_Info(devindex).dv_bltime
-                                    AddHandler CType(RoundPanel1.Controls(pnOtherstr(i)), iwkComboBox).DropDown, AddressOf Pm2_cmb_Obl_DropDown
-                                    AddHandler CType(RoundPanel1.Controls(pnOtherstr(i)), iwkComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_Obl_SelectedIndexChanged
+                                    CType(RoundPanel1.Controls(pnOtherstr(i)), aldatiaComboBox).SelectedValue = Dev_Info(devindex).dv_bltime
+                                    AddHandler CType(RoundPanel1.Controls(pnOtherstr(i)), aldatiaComboBox).DropDown, AddressOf Pm2_cmb_Obl_DropDown
+                                    AddHandler CType(RoundPanel1.Controls(pnOtherstr(i)), aldatiaComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_Obl_SelectedIndexChanged
                                 Case 3
-                                    CType(RoundPanel1.Controls(pnOtherstr(i)), iwkComboBox).SelectedValue = Dev_Info(devindex).dv_apoff
-                                    AddHandler CType(RoundPanel1.Controls(pnOtherstr(i)), iwkComboBox).DropDown, AddressOf Pm2_cmb_Oapoff_DropDown
-                                    AddHandler CType(RoundPanel1.Controls(pnOtherstr(i)), iwkComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_Oapoff_SelectedIndexChanged
+                                    CType(RoundPanel1.Controls(pnOtherstr(i)), aldatiaComboBox).SelectedValue = Dev_Info(devindex).dv_apoff
+                                    AddHandler CType(RoundPanel1.Controls(pnOtherstr(i)), aldatiaComboBox).DropDown, AddressOf Pm2_cmb_Oapoff_DropDown
+                                    AddHandler CType(RoundPanel1.Controls(pnOtherstr(i)), aldatiaComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_Oapoff_SelectedIndexChanged
                                 Case 4
-                                    CType(RoundPanel1.Controls(pnOtherstr(i)), iwkComboBox).SelectedValue = Dev_Info(devindex).dv_tankc
-                                    AddHandler CType(RoundPanel1.Controls(pnOtherstr(i)), iwkComboBox).DropDown, AddressOf Pm2_cmb_Otank_DropDown
-                                    AddHandler CType(RoundPanel1.Controls(pnOtherstr(i)), iwkComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_Otank_SelectedIndexChanged
+                                    CType(RoundPanel1.Controls(pnOtherstr(i)), aldatiaComboBox).SelectedValue = Dev_Info(devindex).dv_tankc
+                                    AddHandler CType(RoundPanel1.Controls(pnOtherstr(i)), aldatiaComboBox).DropDown, AddressOf Pm2_cmb_Otank_DropDown
+                                    AddHandler CType(RoundPanel1.Controls(pnOtherstr(i)), aldatiaComboBox).SelectedIndexChanged, AddressOf Pm2_cmb_Otank_SelectedIndexChanged
                             End Select
                         Else
                             Select Case i
                                 Case 1
-                                    CType(obj(i), iwkComboBox).SelectedValue = Dev_Info(devindex).dv_bz
+                                    CType(obj(i), aldatiaComboBox).SelectedValue = Dev_Info(devindex).dv_bz
                                 Case 2
-                                    CType(obj(i), iwkComboBox).SelectedValue = Dev_Info(devindex).dv_bltime
+                                    CType(obj(i), aldatiaComboBox).SelectedValue = Dev_Info(devindex).dv_bltime
                                 Case 3
-                                    CType(obj(i), iwkComboBox).SelectedValue = CStr(Dev_Info(devindex).dv_apoff)
+                                    CType(obj(i), aldatiaComboBox).SelectedValue = CStr(Dev_Info(devindex).dv_apoff)
                                 Case 4
-                                    CType(obj(i), iwkComboBox).SelectedValue = Dev_Info(devindex).dv_tankc
+                                    CType(obj(i), aldatiaComboBox).SelectedValue = Dev_Info(devindex).dv_tankc
 
                             End Select
 
@@ -335,8 +335,8 @@ Partial Public Class MainForm
                 Else
 
                     For i = 1 To 5
-                        Dim cb As New iwkTextBox
-                        Dim cbCal As New iwkTextBox
+                        Dim cb As New aldatiaTextBox
+                        Dim cbCal As New aldatiaTextBox
                         pnName = "pm2_pn_Tank" + i.ToString
                         p = Pm2_pn_RLItem.Controls(pnName)
 
@@ -358,16 +358,16 @@ Partial Public Class MainForm
                         End While
                         ' This is the reverse swap: a combo box here is replaced by a disabled
                         ' text box that keeps its name and layout.
-                        If TypeOf (obj(1)) Is iwkComboBox Then
-                            copyprop(0).Location = CType(obj(1), iwkComboBox).Location
-                            copyprop(0).Size = CType(obj(1), iwkComboBox).Size
-                            copyprop(0).ForeColor = CType(obj(1), iwkComboBox).ForeColor
-                            copyprop(0).BackColor = CType(obj(1), iwkComboBox).BackColor
-                            copyprop(0).Font = CType(obj(1), iwkComboBox).Font
-                            copyprop(0).TabIndex = CType(obj(1), iwkComboBox).TabIndex
-                            copyprop(0).Enabled = CType(obj(1), iwkComboBox).Enabled
-                            While IsNothing(CType(p.Controls(pnmode(i)), iwkComboBox)) = False
-                                p.Controls.Remove(CType(p.Controls(pnmode(i)), iwkComboBox))
+                        If TypeOf (obj(1)) Is aldatiaComboBox Then
+                            copyprop(0).Location = CType(obj(1), aldatiaComboBox).Location
+                            copyprop(0).Size = CType(obj(1), aldatiaComboBox).Size
+                            copyprop(0).ForeColor = CType(obj(1), aldatiaComboBox).ForeColor
+                            copyprop(0).BackColor = CType(obj(1), aldatiaComboBox).BackColor
+                            copyprop(0).Font = CType(obj(1), aldatiaComboBox).Font
+                            copyprop(0).TabIndex = CType(obj(1), aldatiaComboBox).TabIndex
+                            copyprop(0).Enabled = CType(obj(1), aldatiaComboBox).Enabled
+                            While IsNothing(CType(p.Controls(pnmode(i)), aldatiaComboBox)) = False
+                                p.Controls.Remove(CType(p.Controls(pnmode(i)), aldatiaComboBox))
                             End While
                             cb.Name = pnmode(i)
                             cb.ForeColor = copyprop(0).ForeColor
@@ -391,27 +391,27 @@ Partial Public Class MainForm
                             ' Disabled text boxes are the read-only form; the next call with a
                             ' device connected swaps them back to combo boxes.
                             cb.Enabled = False
-                            While IsNothing(CType(p.Controls(pnmode(i)), iwkTextBox)) = True
+                            While IsNothing(CType(p.Controls(pnmode(i)), aldatiaTextBox)) = True
                                 p.Controls.Add(cb)
                             End While
                         Else
                             If Language = LANG_JP Then
-                                CType(obj(1), iwkTextBox).Text = Dev_Cfg.ModeCfg(Dev_Cfg.TankCfg(i - 1).mMode).ModeNameJP
+                                CType(obj(1), aldatiaTextBox).Text = Dev_Cfg.ModeCfg(Dev_Cfg.TankCfg(i - 1).mMode).ModeNameJP
                             Else
-                                CType(obj(1), iwkTextBox).Text = Dev_Cfg.ModeCfg(Dev_Cfg.TankCfg(i - 1).mMode).ModeNameEN
+                                CType(obj(1), aldatiaTextBox).Text = Dev_Cfg.ModeCfg(Dev_Cfg.TankCfg(i - 1).mMode).ModeNameEN
                             End If
                         End If
 
-                        If TypeOf (obj(2)) Is iwkComboBox Then
-                            copyprop(1).Location = CType(obj(2), iwkComboBox).Location
-                            copyprop(1).Size = CType(obj(2), iwkComboBox).Size
-                            copyprop(1).ForeColor = CType(obj(2), iwkComboBox).ForeColor
-                            copyprop(1).BackColor = CType(obj(2), iwkComboBox).BackColor
-                            copyprop(1).Font = CType(obj(2), iwkComboBox).Font
-                            copyprop(1).TabIndex = CType(obj(2), iwkComboBox).TabIndex
-                            copyprop(1).Enabled = CType(obj(2), iwkComboBox).Enabled
-                            While IsNothing(CType(p.Controls(pncal(i)), iwkComboBox)) = False
-                                p.Controls.Remove(CType(p.Controls(pncal(i)), iwkComboBox))
+                        If TypeOf (obj(2)) Is aldatiaComboBox Then
+                            copyprop(1).Location = CType(obj(2), aldatiaComboBox).Location
+                            copyprop(1).Size = CType(obj(2), aldatiaComboBox).Size
+                            copyprop(1).ForeColor = CType(obj(2), aldatiaComboBox).ForeColor
+                            copyprop(1).BackColor = CType(obj(2), aldatiaComboBox).BackColor
+                            copyprop(1).Font = CType(obj(2), aldatiaComboBox).Font
+                            copyprop(1).TabIndex = CType(obj(2), aldatiaComboBox).TabIndex
+                            copyprop(1).Enabled = CType(obj(2), aldatiaComboBox).Enabled
+                            While IsNothing(CType(p.Controls(pncal(i)), aldatiaComboBox)) = False
+                                p.Controls.Remove(CType(p.Controls(pncal(i)), aldatiaComboBox))
                             End While
                             cbCal.Name = pncal(i)
                             cbCal.ForeColor = copyprop(1).ForeColor
@@ -426,18 +426,18 @@ Partial Public Class MainForm
                             cbCal.TextVarticalAlign = System.Windows.Forms.VisualStyles.VerticalAlignment.Center
                             cbCal.TabIndex = copyprop(1).TabIndex
                             cbCal.Enabled = False
-                            While IsNothing(CType(p.Controls(pncal(i)), iwkTextBox)) = True
+                            While IsNothing(CType(p.Controls(pncal(i)), aldatiaTextBox)) = True
                                 p.Controls.Add(cbCal)
                             End While
 
 
                         Else
 
-                            CType(obj(2), iwkTextBox).Text = CStr(Dev_Cfg.TankCfg(i - 1).cMode + 1) + "点"
+                            CType(obj(2), aldatiaTextBox).Text = CStr(Dev_Cfg.TankCfg(i - 1).cMode + 1) + "点"
 
                         End If
 
-                        CType(obj(3), iwkTextBox).Enabled = False
+                        CType(obj(3), aldatiaTextBox).Enabled = False
                         CType(obj(4), Button).Enabled = False
                     Next
 
@@ -449,20 +449,20 @@ Partial Public Class MainForm
                     obj(4) = RoundPanel1.Controls("pm2_cmb_Otank")
 
                     For i = 1 To 4
-                        Dim cb As New iwkTextBox
-                        If TypeOf (obj(i)) Is iwkComboBox Then
-                            pnOtherstr(i) = CType(obj(i), iwkComboBox).Name
-                            copyprop(i).Location = CType(obj(i), iwkComboBox).Location
-                            copyprop(i).Size = CType(obj(i), iwkComboBox).Size
-                            copyprop(i).ForeColor = CType(obj(i), iwkComboBox).ForeColor
-                            copyprop(i).BackColor = CType(obj(i), iwkComboBox).BackColor
-                            copyprop(i).Font = CType(obj(i), iwkComboBox).Font
-                            copyprop(i).TabIndex = CType(obj(i), iwkComboBox).TabIndex
-                            copyprop(i).Enabled = CType(obj(i), iwkComboBox).Enabled
+                        Dim cb As New aldatiaTextBox
+                        If TypeOf (obj(i)) Is aldatiaComboBox Then
+                            pnOtherstr(i) = CType(obj(i), aldatiaComboBox).Name
+                            copyprop(i).Location = CType(obj(i), aldatiaComboBox).Location
+                            copyprop(i).Size = CType(obj(i), aldatiaComboBox).Size
+                            copyprop(i).ForeColor = CType(obj(i), aldatiaComboBox).ForeColor
+                            copyprop(i).BackColor = CType(obj(i), aldatiaComboBox).BackColor
+                            copyprop(i).Font = CType(obj(i), aldatiaComboBox).Font
+                            copyprop(i).TabIndex = CType(obj(i), aldatiaComboBox).TabIndex
+                            copyprop(i).Enabled = CType(obj(i), aldatiaComboBox).Enabled
 
-                            RoundPanel1.Controls.Remove(CType(RoundPanel1.Controls(pnOtherstr(i)), iwkComboBox))
-                            While IsNothing(CType(RoundPanel1.Controls(pnOtherstr(i)), iwkComboBox)) = False
-                                RoundPanel1.Controls.Remove(CType(RoundPanel1.Controls(pnOtherstr(i)), iwkComboBox))
+                            RoundPanel1.Controls.Remove(CType(RoundPanel1.Controls(pnOtherstr(i)), aldatiaComboBox))
+                            While IsNothing(CType(RoundPanel1.Controls(pnOtherstr(i)), aldatiaComboBox)) = False
+                                RoundPanel1.Controls.Remove(CType(RoundPanel1.Controls(pnOtherstr(i)), aldatiaComboBox))
                             End While
                             cb.Name = pnOtherstr(i)
                             cb.ForeColor = copyprop(i).ForeColor
@@ -490,19 +490,19 @@ Partial Public Class MainForm
                             cb.TextVarticalAlign = System.Windows.Forms.VisualStyles.VerticalAlignment.Center
                             cb.TabIndex = copyprop(i).TabIndex
                             cb.Enabled = False
-                            While IsNothing(CType(RoundPanel1.Controls(pnOtherstr(i)), iwkTextBox)) = True
+                            While IsNothing(CType(RoundPanel1.Controls(pnOtherstr(i)), aldatiaTextBox)) = True
                                 RoundPanel1.Controls.Add(cb)
                             End While
                         Else
                             Select Case i
                                 Case 1
-                                    CType(obj(i), iwkTextBox).Text = OBBT(Dev_Info(devindex).dv_bz)
+                                    CType(obj(i), aldatiaTextBox).Text = OBBT(Dev_Info(devindex).dv_bz)
                                 Case 2
-                                    CType(obj(i), iwkTextBox).Text = CStr(Dev_Info(devindex).dv_bltime) + "sec"
+                                    CType(obj(i), aldatiaTextBox).Text = CStr(Dev_Info(devindex).dv_bltime) + "sec"
                                 Case 3
-                                    CType(obj(i), iwkTextBox).Text = CStr(Dev_Info(devindex).dv_apoff) + "min"
+                                    CType(obj(i), aldatiaTextBox).Text = CStr(Dev_Info(devindex).dv_apoff) + "min"
                                 Case 4
-                                    CType(obj(i), iwkTextBox).Text = CStr(Dev_Info(devindex).dv_tankc)
+                                    CType(obj(i), aldatiaTextBox).Text = CStr(Dev_Info(devindex).dv_tankc)
                             End Select
                         End If
                     Next
