@@ -1,4 +1,3 @@
-Imports System.Drawing.Drawing2D
 Public Class CopyForm
     Private pr As Integer = 40
 

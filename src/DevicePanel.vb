@@ -1,4 +1,3 @@
-Imports System.Drawing.Imaging
 Imports System.Threading
 
 Public Class DevicePanel

@@ -1,7 +1,3 @@
-Imports System.Data.OleDb
-Imports System.Threading
-Imports System.IO.Ports
-Imports zenneria
 Imports System.Drawing
 
 Partial Public Class MainForm

@@ -1,17 +1,3 @@
-Imports System.IO.Ports
-Imports System.Management
-Imports System.Net.Mime.MediaTypeNames
-Imports System.Runtime.CompilerServices
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement.ProgressBar
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement.Tab
-Imports DocumentFormat.OpenXml.InkML
-Imports ClosedXML.Excel
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement.TextBox
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement.Window
-Imports System.ComponentModel.Design
-Imports System.ComponentModel.Design.ObjectSelectorEditor
-
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 

@@ -1,6 +1,3 @@
-Imports ClosedXML.Excel
-Imports System.Management
-Imports System.Drawing.Text
 Imports System.Threading
 
 Partial Public Class MainForm

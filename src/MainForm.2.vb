@@ -1,10 +1,7 @@
-Imports System.IO.Ports
 Imports System.Threading
-Imports System.Drawing.Printing
 Imports System.Windows.Forms
 Imports System.Drawing
 Imports System.Text
-Imports System.ComponentModel
 Imports Microsoft.Win32
 
 Partial Public Class MainForm

@@ -1,6 +1,3 @@
-Imports System.IO.Ports
-Imports System.Math
-
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 

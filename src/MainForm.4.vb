@@ -1,14 +1,4 @@
-Imports zenneria_controls.DisTextBox
-Imports zenneria_controls.iwkTextBox
-Imports zenneria_controls.iwkComboBox
-
-Imports DocumentFormat.OpenXml
-Imports DocumentFormat.OpenXml.Spreadsheet
-Imports DocumentFormat.OpenXml.Packaging
-Imports DocumentFormat.OpenXml.Drawing
-
 Imports System
-Imports System.IO.Ports
 Imports Microsoft.VisualBasic
 
 Partial Public Class MainForm

@@ -1,20 +1,4 @@
-Imports System.Drawing.Printing
-Imports System.IO.Ports
-Imports ClosedXML
-Imports ClosedXML.Excel
-Imports ClosedXML.Graphics
-Imports System.Net.Mime.MediaTypeNames
-Imports System.Globalization.CultureInfo
-Imports DocumentFormat.OpenXml.Office2013.Drawing
-Imports System.Data.OleDb
-Imports PR_Series.zenneria
-Imports PR_Series.Sql_Class
-Imports PR_Series.Utility
-Imports PR_Series.Controls
 Imports System.ComponentModel
-Imports System.Management
-Imports DocumentFormat.OpenXml.Office.Word
-Imports System.Data.Common
 
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form

@@ -1,5 +1,3 @@
-Imports System.Drawing.Drawing2D
-
 Public Class RoundPanel
     ''' <summary>
     ''' The dialogs overwrite this default with their own radius minus 2 at Load.

@@ -1,4 +1,3 @@
-Imports System.Threading.Timer
 Public Class SplashForm
     'タイマオブジェクト
     Public SpTimer As New System.Windows.Forms.Timer()

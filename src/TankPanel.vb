@@ -1,7 +1,5 @@
 Imports System.ComponentModel
-Imports System.Data.Common
 Imports System.Drawing.Drawing2D
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement.ToolBar
 
 Public Class TankPanel
     Dim pr As Integer = 16

@@ -1,4 +1,3 @@
-Imports System.Drawing.Drawing2D
 Public Class WaitForm
     Private pr As Integer = 40
     Private msg As String = ""

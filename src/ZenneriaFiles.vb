@@ -1,5 +1,4 @@
 Imports System.Drawing.Printing
-Imports System.Runtime.InteropServices
 
 Imports DocumentFormat.OpenXml
 Imports DocumentFormat.OpenXml.Spreadsheet

@@ -1,5 +1,3 @@
-Imports System.Windows.Forms.ComboBox
-
 Public Class aldatiaComboBox
     Inherits ComboBox
 

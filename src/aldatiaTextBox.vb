@@ -1,5 +1,4 @@
 Imports System.Text
-Imports System.Runtime.InteropServices
 Imports System.ComponentModel
 Imports System.Windows.Forms.VisualStyles
 

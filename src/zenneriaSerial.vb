@@ -1,6 +1,3 @@
-Imports System.IO.Ports
-Imports System.Data.OleDb
-
 Module zenneriaSerial
     'シリアル処理関係の変数を定義する
     Public OpenPort As String 'コンボボックスドロップで指定されたSerial PortName
