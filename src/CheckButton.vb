@@ -11,7 +11,7 @@ Public Class CheckButton
         Set(value As Boolean)
             ck = value
             ' Runs on every assignment, even when the value does not change.
-            ChechedChange()
+            CheckedChange()
         End Set
     End Property
 
@@ -32,7 +32,7 @@ Public Class CheckButton
         EnImage = Me.Image
     End Sub
 
-    Private Sub ChechedChange()
+    Private Sub CheckedChange()
         Try
 
             ' When the image for the new state is Nothing, the button keeps the image it already

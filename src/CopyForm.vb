@@ -23,7 +23,7 @@ Public Class CopyForm
         End Get
     End Property
 
-    Private Sub RoundForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub CopyForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Same 2 px inset and radius pr-2 as the other rounded forms.
         Me.RoundPanel1.Round = pr - 2
         Me.RoundPanel1.Location = New System.Drawing.Point(2, 2)

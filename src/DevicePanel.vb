@@ -14,7 +14,7 @@ Public Class DevicePanel
     Dim cnBC As Color
     Const ModeDefault As Integer = 0
     Const ModeEnable As Integer = 1
-    Const ModeHobber As Integer = 2
+    Const ModeHover As Integer = 2
     Const NotConnect As Integer = 0
     Const ConnectStandby As Integer = 1
     Const Connected As Integer = 2
@@ -36,16 +36,16 @@ Public Class DevicePanel
         End Get
         Set(value As Integer)
             PanelMode = value
-            ModeRefrect()
+            ModeReflect()
         End Set
     End Property
-    Public Property ConnectionDvice As Integer
+    Public Property ConnectionDevice As Integer
         Get
             Return Dev_Connect
         End Get
         Set(value As Integer)
             Dev_Connect = value
-            ConnectRefrect()
+            ConnectReflect()
         End Set
     End Property
 
@@ -63,7 +63,7 @@ Public Class DevicePanel
         End Get
         Set(value As String)
             Me.Dtb_Name.Text = value
-            DevNameRefrect()
+            DevNameReflect()
         End Set
     End Property
 
@@ -137,16 +137,16 @@ Public Class DevicePanel
 
     Private Sub DevicePanel_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Call ItemSet()
-        Call ModeRefrect()
+        Call ModeReflect()
     End Sub
 
     Public Sub ItemSet()
         ' PanelBorder is indexed by the mode constants 0–2, which is why the array is declared
-        ' with upper bound 2. Load calls this before the first ModeRefrect. Until then the entries
+        ' with upper bound 2. Load calls this before the first ModeReflect. Until then the entries
         ' are empty colours.
         PanelBorder(ModeDefault) = Color.White
         PanelBorder(ModeEnable) = Color.FromArgb(0, 114, 202)
-        PanelBorder(ModeHobber) = Color.FromArgb(91, 113, 145)
+        PanelBorder(ModeHover) = Color.FromArgb(91, 113, 145)
     End Sub
 
     ''' <summary>
@@ -160,20 +160,20 @@ Public Class DevicePanel
             If Me.Name = EnableDevice Then
                 PanelMode = ModeEnable
             Else
-                PanelMode = ModeHobber
+                PanelMode = ModeHover
             End If
-            ModeRefrect()
+            ModeReflect()
             PanelMode = PreMode
         End If
     End Sub
 
     Private Sub DevicePanel_MouseLeave(sender As Object, e As EventArgs) Handles MyBase.MouseLeave
         If MainForm.PanelManager1.SelectedPanel.Name <> "ManagedPanel2" Then
-            ModeRefrect()
+            ModeReflect()
         End If
     End Sub
 
-    Public Sub ModeRefrectAll()
+    Public Sub ModeReflectAll()
         ' Names are built as "dv_0" plus the index: i = 3 gives "dv_03", i = 12 gives "dv_012". A
         ' name with no matching control makes Controls return Nothing, and reading .Name on it
         ' throws.
@@ -182,7 +182,7 @@ Public Class DevicePanel
                 If .Name = EnableDevice Then
                     .PanelMode = ModeEnable
                 End If
-                .ModeRefrect()
+                .ModeReflect()
             End With
         Next i
     End Sub
@@ -191,7 +191,7 @@ Public Class DevicePanel
             Dim DevName As String = MainForm.Pn_LLItem.Controls("dv_0" & i).Name
             With CType(MainForm.Pn_LLItem.Controls(DevName), DevicePanel)
                 .PanelMode = ModeDefault
-                .ModeRefrect()
+                .ModeReflect()
             End With
         Next i
     End Sub
@@ -199,7 +199,7 @@ Public Class DevicePanel
     ''' ItemName is only filled in when empty. The redraw always uses this instance's DeviceMode
     ''' through its own setters. Hover mode falls into Case Else and changes nothing.
     ''' </summary>
-    Public Sub ModeRefrectA(Optional ItemName As String = "")
+    Public Sub ModeReflectA(Optional ItemName As String = "")
 
         If ItemName = "" Then
             ItemName = Me.Name
@@ -227,7 +227,7 @@ Public Class DevicePanel
 
     End Sub
 
-    Public Sub ModeRefrect()
+    Public Sub ModeReflect()
         Select Case PanelMode
             Case ModeDefault
                 Me.pn_Left.BackgroundImage = My.Resources.dvbg_lnml
@@ -249,17 +249,17 @@ Public Class DevicePanel
                     Me.Dtb_Connect.ForeColor = Color.White
                     Me.Dtb_Connect.BackColor = Color.FromArgb(16, 95, 207)
                 End If
-            Case ModeHobber
+            Case ModeHover
                 ' The hover look is skipped for the panel named by EnableDevice, so the selected
                 ' panel keeps its active look under the mouse.
                 If Me.Name <> EnableDevice Then
                     Me.pn_Left.BackgroundImage = My.Resources.dvbg_lsel
                     Me.Pn_Bottom.BackgroundImage = My.Resources.dvbg_bsel
                     Me.Pn_Right.BackgroundImage = My.Resources.dvbg_rsel
-                    Me.pn_Top.BackColor = PanelBorder(ModeHobber)
+                    Me.pn_Top.BackColor = PanelBorder(ModeHover)
                     If Dev_Connect = Connected Then
                         Me.Dtb_Connect.ForeColor = Color.White
-                        Me.Dtb_Connect.BackColor = PanelBorder(ModeHobber)
+                        Me.Dtb_Connect.BackColor = PanelBorder(ModeHover)
                     End If
                 End If
         End Select
@@ -267,7 +267,7 @@ Public Class DevicePanel
 
     End Sub
 
-    Public Sub DevNameRefrect()
+    Public Sub DevNameReflect()
         ' The bitmap only provides a Graphics for MeasureString. In both branches the measured
         ' width is replaced by a width that reaches 10 pixels short of the right edge, which is
         ' the width of Pn_Right.
@@ -306,7 +306,7 @@ Public Class DevicePanel
     ''' Connected and standby both show the indicator, with different images. Any other value hides
     ''' the indicator and the label.
     ''' </summary>
-    Public Sub ConnectRefrect()
+    Public Sub ConnectReflect()
         Try
             If Dev_Connect = Connected Then
                 Me.Pb_LED.Image = My.Resources.cnn_Enable
@@ -337,7 +337,7 @@ Public Class DevicePanel
             LengthW = .Width
             ' Here only Connected keeps the indicator and label visible. Every other state hides
             ' them.
-            If Me.ConnectionDvice = Connected Then
+            If Me.ConnectionDevice = Connected Then
                 Me.Dtb_Connect.Visible = True
                 Me.Pb_LED.Visible = True
             Else
@@ -464,7 +464,7 @@ Public Class DevicePanel
 
                 If EnableDevice IsNot Nothing Then
                     CType(MainForm.Pn_LLItem.Controls(EnableDevice), DevicePanel).DeviceMode = ModeDefault
-                    ModeRefrectA(EnableDevice)
+                    ModeReflectA(EnableDevice)
                 End If
                 If EnableDevice IsNot sender.name Then
 
@@ -488,7 +488,7 @@ Public Class DevicePanel
                             .PanelManager1.SelectedPanel = MainForm.ManagedPanel1
                             .PanelManager1.Visible = True
                             Call BtnVChange(False)
-                            ModeRefrectA(EnableDevice)
+                            ModeReflectA(EnableDevice)
                             Exit Sub
                         End With
                     ElseIf RC = -1 Then
@@ -502,7 +502,7 @@ Public Class DevicePanel
                             .PanelManager1.SelectedPanel = .ManagedPanel1
                             .PanelManager1.Visible = True
                             Call BtnVChange(False)
-                            ModeRefrectA(EnableDevice)
+                            ModeReflectA(EnableDevice)
                         End With
                         ' This panel is already marked selected when the exception is thrown. The
                         ' Catch always shows "FileReadErr" whatever was thrown.
@@ -519,7 +519,7 @@ Public Class DevicePanel
                             .Pm1_tb_DvName.Text = Dtb_Name.Text
                         End With
                         Call BtnVChange(True)
-                        ModeRefrectA(EnableDevice)
+                        ModeReflectA(EnableDevice)
                     End If
                     MainForm.Pm1_tb_DvName.Focus()
                 Else
@@ -541,7 +541,7 @@ Public Class DevicePanel
                                 .PanelManager1.SelectedPanel = .ManagedPanel1
                                 .PanelManager1.Visible = True
                                 Call BtnVChange(False)
-                                ModeRefrectA(EnableDevice)
+                                ModeReflectA(EnableDevice)
                             End With
                             Exit Sub
                         ElseIf RC = -1 Then
@@ -559,13 +559,13 @@ Public Class DevicePanel
                                 .Pm1_tb_DvName.Text = Dtb_Name.Text
                             End With
                             Call BtnVChange(True)
-                            ModeRefrectA(EnableDevice)
+                            ModeReflectA(EnableDevice)
                         End If
                     Else
                         EnableDevice = Me.Name
                         OpenDevMFG = Dtb_MFG.Text
                         PanelMode = ModeEnable
-                        ModeRefrectA(EnableDevice)
+                        ModeReflectA(EnableDevice)
                     End If
                     MainForm.Pm1_tb_DvName.Focus()
                 End If
@@ -574,11 +574,11 @@ Public Class DevicePanel
                 ' On pages other than ManagedPanel1, a click only moves the selection highlight.
                 If EnableDevice IsNot Nothing Then
                     CType(MainForm.Pn_LLItem.Controls(EnableDevice), DevicePanel).DeviceMode = ModeDefault
-                    ModeRefrectA(EnableDevice)
+                    ModeReflectA(EnableDevice)
                 End If
                 EnableDevice = Me.Name
                 PanelMode = ModeEnable
-                ModeRefrectA(EnableDevice)
+                ModeReflectA(EnableDevice)
 
             End If
             MainForm.DGSizeSet()
@@ -595,7 +595,7 @@ Public Class DevicePanel
             ' according to ExportType.
             If vc = True Then
                 .Pm1_pb_Print_btn.Image = My.Resources.btn_Print
-                If AldatiaFSSystem.ExportType = EXP_XML Then
+                If AldatiaFSSystem.ExportType = EXP_XLSX Then
                     .Pm1_pb_CSV_btn.Image = My.Resources.btn_xlsx
                 Else
                     .Pm1_pb_CSV_btn.Image = My.Resources.btn_csv
@@ -737,12 +737,12 @@ Public Class DevicePanel
                         ImageRotate(False).GetAwaiter()
                         ConnectedEnable = False
                         Dev_Connect = NotConnect
-                        ConnectRefrect()
+                        ConnectReflect()
 
                         MainForm.ConnectionView()
                         MainForm.ConnectView(False)
                         PanelMode = ModeDefault
-                        ModeRefrectA(EnableDevice)
+                        ModeReflectA(EnableDevice)
                         '接続が切断されたデバイスを確認
                         Await Task.Run(Sub() CheckMonData())
                         MainForm.ResetDeviceList()
@@ -776,7 +776,7 @@ Public Class DevicePanel
                 ' takes over EnableDevice.
                 If Not IsNothing(EnableDevice) Then
                     CType(MainForm.Pn_LLItem.Controls(EnableDevice), DevicePanel).DeviceMode = ModeDefault
-                    ModeRefrectA(EnableDevice)
+                    ModeReflectA(EnableDevice)
                 End If
                 ' This snapshot is taken after the settings are loaded. It is what the close path
                 ' resets Dev_Cfg_org to after saving.
@@ -784,7 +784,7 @@ Public Class DevicePanel
 
                 EnableDevice = Me.Name
                 PanelMode = ModeEnable
-                ModeRefrectA(EnableDevice)
+                ModeReflectA(EnableDevice)
                 MainForm.Pm2_tb_DvName.Focus()
             Else
                 DevNameProcess = True

@@ -47,7 +47,7 @@ Partial Public Class MainForm
 
             ' This is a quarter of the width of "A", used as the inner padding for aligned text;
             ' with a 12 px wide "A" it is 3.
-            Dim center As Single = G.MeasureString("A", PrtFont).Width / 4
+            Dim textInset As Single = G.MeasureString("A", PrtFont).Width / 4
 
             Dim RowCount As Integer = 0
             Dim PrtentBkFlg As Boolean = False
@@ -128,7 +128,7 @@ Partial Public Class MainForm
                 ' Up to four digits the number is pulled left by a quarter character width; from
                 ' 10000 on it is right-aligned at the cell edge so the wider number still fits.
                 If PrtRowCount + 1 < 10000 Then
-                    G.DrawString(PrtRowCount + 1, PrtFont, Brushes.Black, Col + CellWidth - center, StrYPos, sf)
+                    G.DrawString(PrtRowCount + 1, PrtFont, Brushes.Black, Col + CellWidth - textInset, StrYPos, sf)
                 Else
                     G.DrawString(PrtRowCount + 1, PrtFont, Brushes.Black, Col + CellWidth, StrYPos, sf)
                 End If
@@ -156,7 +156,7 @@ Partial Public Class MainForm
                 rect = New Rectangle(New Point(Col, YPos), New Size(CellWidth, PrtFont.Height * 1.5))
                 G.DrawRectangle(LinePen, rect)
                 ' This cell is drawn without sf, so it is left-aligned with a small inset.
-                G.DrawString(PrtDataTable.Rows(PrtRowCount)(2), PrtFont, Brushes.Black, Col + center, StrYPos)
+                G.DrawString(PrtDataTable.Rows(PrtRowCount)(2), PrtFont, Brushes.Black, Col + textInset, StrYPos)
                 sf.Alignment = StringAlignment.Far
 
                 ' 現在値
@@ -172,14 +172,14 @@ Partial Public Class MainForm
                 Else
                     strval = PrtDataTable.Rows(PrtRowCount)(3)
                 End If
-                G.DrawString(strval, PrtFont, Brushes.Black, Col + CellWidth - center, StrYPos, sf)
+                G.DrawString(strval, PrtFont, Brushes.Black, Col + CellWidth - textInset, StrYPos, sf)
 
                 ' 単位
                 Col = Col + CellWidth
                 CellWidth = PrtArea.Width * PrtColWidth(5)
                 rect = New Rectangle(New Point(Col, YPos), New Size(CellWidth, PrtFont.Height * 1.5))
                 G.DrawRectangle(LinePen, rect)
-                G.DrawString(PrtDataTable.Rows(PrtRowCount)(4), PrtFont, Brushes.Black, Col + CellWidth - center, StrYPos, sf)
+                G.DrawString(PrtDataTable.Rows(PrtRowCount)(4), PrtFont, Brushes.Black, Col + CellWidth - textInset, StrYPos, sf)
 
                 Col = Col + CellWidth
                 CellWidth = PrtArea.Width * PrtColWidth(6)
@@ -192,7 +192,7 @@ Partial Public Class MainForm
                 Else
                     valtemp = PrtDataTable.Rows(PrtRowCount)(5)
                 End If
-                G.DrawString(valtemp, PrtFont, Brushes.Black, Col + CellWidth - center, StrYPos, sf)
+                G.DrawString(valtemp, PrtFont, Brushes.Black, Col + CellWidth - textInset, StrYPos, sf)
                 sf.Alignment = StringAlignment.Center
 
                 Col = Col + CellWidth

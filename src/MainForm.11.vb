@@ -15,7 +15,7 @@ Partial Public Class MainForm
 
 
         zenneria.WMI_Threading = True
-        Dim timer1count As Boolean
+        Dim connectedChanged As Boolean
         Try
 
             ' One empty entry, so UBound and Clone below have an array to work on.
@@ -35,7 +35,7 @@ Partial Public Class MainForm
             Threading.Thread.Sleep(1000)
             Call USBProduct.USB_Name()
 
-            Dim searcher1 As ManagementObjectSearcher
+            Dim searcher As ManagementObjectSearcher
 
             Dim i As Integer
 
@@ -83,14 +83,14 @@ Partial Public Class MainForm
             'シリアルポート一斉開放
             If zenneriaSerial.ConnectMFG_org.Length > zenneriaSerial.ConnectMFG.Length Then
                 '切断ありの場合
-                Dim zz() As String
+                Dim removedSerials() As String
                 Dim a As Boolean
                 Dim p As Integer
 
-                ' zz gets a slot for every old entry, since a monitor plugged in during the same
+                ' removedSerials gets a slot for every old entry, since a monitor plugged in during the same
                 ' interval can leave more entries removed than the difference in length, and is
                 ' cut to the removed ones after the loop.
-                ReDim zz(UBound(zenneriaSerial.ConnectMFG_org))
+                ReDim removedSerials(UBound(zenneriaSerial.ConnectMFG_org))
                 For i = 0 To UBound(zenneriaSerial.ConnectMFG_org)
                     If Array.IndexOf(zenneriaSerial.ConnectMFG, zenneriaSerial.ConnectMFG_org(i).SerialNo) >= 0 Then
                         a = True
@@ -99,9 +99,9 @@ Partial Public Class MainForm
                     End If
 
                     If a = False Then
-                        zz(p) = zenneriaSerial.ConnectMFG_org(i).SerialNo
+                        removedSerials(p) = zenneriaSerial.ConnectMFG_org(i).SerialNo
                         For ii = 0 To UBound(zenneria.Dev_Info)
-                            If zz(p) = zenneria.Dev_Info(ii).dv_serial Then
+                            If removedSerials(p) = zenneria.Dev_Info(ii).dv_serial Then
                                 zenneria.Dev_Info(ii).dv_port = ""
                             End If
                         Next
@@ -110,12 +110,12 @@ Partial Public Class MainForm
                         a = False
                     End If
                 Next
-                ReDim Preserve zz(p - 1)
+                ReDim Preserve removedSerials(p - 1)
                 If PanelManager1.SelectedPanel.Name = "ManagedPanel2" Then
                     i = Array.IndexOf(zenneria.Dev_Info, zenneria.OpenDevMFG)
 
-                    For p = 0 To UBound(zz)
-                        If zz(p) = zenneria.Dev_Info(i).dv_serial Then
+                    For p = 0 To UBound(removedSerials)
+                        If removedSerials(p) = zenneria.Dev_Info(i).dv_serial Then
                             zenneria.Dev_Cfg = zenneria.DeepClone(zenneria.Dev_Cfg_org)
 
                             Me.Invoke(Sub()
@@ -136,17 +136,17 @@ Partial Public Class MainForm
                 ReDim Preserve zenneriaSerial.ConnectMFG_org(UBound(zenneriaSerial.ConnectMFG))
             End If
 
-            searcher1 = New ManagementObjectSearcher
+            searcher = New ManagementObjectSearcher
 
             ' Only USB serial ports that Windows reports as working, with error code 0.
-            searcher1.Query.QueryString = "Select * FROM Win32_PnPEntity WHERE Name Like 'USB Serial Port%' AND ConfigManagerErrorCode = 0"
+            searcher.Query.QueryString = "Select * FROM Win32_PnPEntity WHERE Name Like 'USB Serial Port%' AND ConfigManagerErrorCode = 0"
 
-            If IsNothing(searcher1.Get) Then
+            If IsNothing(searcher.Get) Then
                 'シリアルポートなし
                 Exit Sub
             End If
 
-            MS = searcher1.Get
+            MS = searcher.Get
             strErr = ""
 
             If IsNothing(zenneria.Dev_Info) = False Then
@@ -289,7 +289,7 @@ Partial Public Class MainForm
                                             ComFind = True
                                         End If
 
-                                        timer1count = True
+                                        connectedChanged = True
 
                                         '新デバイスならNewデバイス登録
                                         If ComFind = False Then
@@ -313,7 +313,7 @@ Partial Public Class MainForm
                                                 zenneria.WaitFormMessage = "新しいモニタを登録中です。" & vbCrLf & "しばらくお待ちください。"
                                                 ' GetDevParm clears ThreadEnable on every return.
                                                 zenneria.ThreadEnable = True
-                                                Dim tx As New Threading.Thread(AddressOf thread_WaitForm)
+                                                Dim tx As New Threading.Thread(AddressOf Thread_WaitForm)
                                                 tx.Start()
 
                                                 '論理モニタ登録
@@ -405,7 +405,7 @@ NextMO:
                     Me.Invoke(Sub() 'Invokeを使わないとクロススレッド違反が発生する
                                   ResetDeviceList()
                               End Sub)
-                ElseIf connected IsNot zenneria.Dev_Info Or timer1count Then
+                ElseIf connected IsNot zenneria.Dev_Info Or connectedChanged Then
                     zenneria.Dev_Info = connected.Clone
                     connected = Nothing
                     zenneria.Dev_Item = zenneria.Dev_Info.Length

@@ -88,7 +88,7 @@ Partial Public Class MainForm
         Dim jResult As String = "Err"
         Try
             '接続台数チェック
-            Dim jMFG As String = ""
+            Dim jPort As String = ""
             Dim iMFG As String = ""
             Dim jRdr As DataRow
             Dim iRead As String
@@ -96,13 +96,13 @@ Partial Public Class MainForm
             Dim jIndex = Array.IndexOf(Dev_Info, OpenDevMFG)
             If Not jIndex = -1 Then
                 With Dev_Info(jIndex)
-                    jMFG = .dv_port
+                    jPort = .dv_port
                     iMFG = .dv_id
                     jOpenIndex = jIndex
                 End With
             End If
             ' A selected device with no port counts as not connected.
-            If jMFG = "" Then
+            If jPort = "" Then
                 Return "未接続"
             End If
             Dim i As Integer
@@ -132,7 +132,7 @@ Partial Public Class MainForm
                 Return jResult
             ElseIf k = 1 Then
                 '１台のみの場合　ゴミ取り
-                If Not jMFG Is "" Then
+                If Not jPort Is "" Then
                     '接続されている場合
                 Else
                     AttFormOpen(300, 200, "通信に失敗しました。" & vbCrLf & "接続を見直してください。", True)
@@ -313,25 +313,25 @@ Partial Public Class MainForm
                                             ' becomes 123.45, shown with the mode's decimal
                                             ' places. The two ±99999999 values above are kept
                                             ' unscaled as text.
-                                            Dim city As Decimal = CDbl(iArray(4)) / 10000
-                                            jRdr(3) = DPParam(city, strDP)
+                                            Dim scaledValue As Decimal = CDbl(iArray(4)) / 10000
+                                            jRdr(3) = DPParam(scaledValue, strDP)
                                         End If
                                     Case 5
-                                        Dim city As Decimal = CDbl(iArray(5)) / 100
-                                        jRdr(4) = DPParam(city, 2)
+                                        Dim scaledValue As Decimal = CDbl(iArray(5)) / 100
+                                        jRdr(4) = DPParam(scaledValue, 2)
                                     Case 6
                                         ' Field 6 is in hundredths and is shown with the mode's
                                         ' decimals, but never more than 2. Column 6 is 1 only when
                                         ' this value is nonzero and the field-4 level is below it.
                                         ' For example, a level of 1234500 (123.45) with field 6 at
                                         ' 15000 (150.00) gives 1.
-                                        Dim city As Decimal = CDbl(iArray(6)) / 100
+                                        Dim scaledValue As Decimal = CDbl(iArray(6)) / 100
                                         If strDP > 2 Then
-                                            jRdr(5) = DPParam(city, 2)
+                                            jRdr(5) = DPParam(scaledValue, 2)
                                         Else
-                                            jRdr(5) = DPParam(city, strDP)
+                                            jRdr(5) = DPParam(scaledValue, strDP)
                                         End If
-                                        If city = 0 Then
+                                        If scaledValue = 0 Then
                                             jRdr(6) = 0
                                         ElseIf (CDec(CDbl(iArray(4)) / 10000) < CDec(CDbl(iArray(6)) / 100)) Then
                                             jRdr(6) = 1
@@ -572,11 +572,11 @@ Partial Public Class MainForm
         Dim jResult() As String
         Try
             Dim outStr As String = Nothing
-            Dim triesLeft As Integer
+            Dim tryNo As Integer
             With SerialPort1
                 ' Up to three attempts are made. A non-OK reply is retried, and after the third
                 ' attempt its first token is returned.
-                For triesLeft = 1 To 3
+                For tryNo = 1 To 3
                     ' WriteLine adds SerialPort.NewLine after the vbCrLf, so each of these
                     ' commands ends with both terminators.
                     .WriteLine("GMFG" + vbCrLf)
@@ -608,9 +608,9 @@ Partial Public Class MainForm
         Dim jResult As String
         Try
             Dim outStr As String = Nothing
-            Dim triesLeft As Integer
+            Dim tryNo As Integer
             With SerialPort1
-                For triesLeft = 1 To 3
+                For tryNo = 1 To 3
                     .WriteLine("BUILD" + vbCrLf)
                     Do
                         outStr = .ReadLine()
@@ -639,9 +639,9 @@ Partial Public Class MainForm
         Dim jResult As String
         Try
             Dim outStr As String = Nothing
-            Dim triesLeft As Integer
+            Dim tryNo As Integer
             With SerialPort1
-                For triesLeft = 1 To 3
+                For tryNo = 1 To 3
                     .WriteLine("VERS" + vbCrLf)
                     Do
                         outStr = .ReadLine()
@@ -669,9 +669,9 @@ Partial Public Class MainForm
         Dim jResult() As String
         Try
             Dim outStr As String = Nothing
-            Dim triesLeft As Integer
+            Dim tryNo As Integer
             With SerialPort1
-                For triesLeft = 1 To 3
+                For tryNo = 1 To 3
                     .WriteLine("GNAME " & Lng & " " & Num & vbCrLf)
                     Do
                         outStr = .ReadLine()
@@ -700,9 +700,9 @@ Partial Public Class MainForm
         Dim jResult() As String
         Try
             Dim outStr As String = Nothing
-            Dim triesLeft As Integer
+            Dim tryNo As Integer
             With SerialPort1
-                For triesLeft = 1 To 3
+                For tryNo = 1 To 3
                     .WriteLine("GETP " & PNo & vbCrLf)
                     Do
                         outStr = .ReadLine()
@@ -731,9 +731,9 @@ Partial Public Class MainForm
         Dim jResult() As String
         Try
             Dim outStr As String = Nothing
-            Dim triesLeft As Integer
+            Dim tryNo As Integer
             With SerialPort1
-                For triesLeft = 1 To 3
+                For tryNo = 1 To 3
                     .WriteLine("LOGG " & TankNo & vbCrLf)
                     Do
                         outStr = .ReadLine()
@@ -761,9 +761,9 @@ Partial Public Class MainForm
         Try
             GetLogLength = -1
             Dim outStr As String = Nothing
-            Dim triesLeft As Integer
+            Dim tryNo As Integer
             With SerialPort1
-                For triesLeft = 1 To 3
+                For tryNo = 1 To 3
                     .WriteLine("LOGN " & TankNo & vbCrLf)
                     Do
                         outStr = .ReadLine()

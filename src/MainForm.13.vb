@@ -463,7 +463,7 @@ End Class
 
         ''' <summary>デバイス定義セット処理</summary>
         Public Sub SetDevInfo(DeviceID As String, SerialNo As String, DeviceName As String, ProductName As String, PortNo As String,
-                              TankCount As Integer, LastModifiedDate As Date, Buzzar As Integer, TimeSync As Boolean, BackLightTime As Integer, AutoPowerOff As Integer)
+                              TankCount As Integer, LastModifiedDate As Date, Buzzer As Integer, TimeSync As Boolean, BackLightTime As Integer, AutoPowerOff As Integer)
             Me.dv_id = DeviceID
             Me.dv_serial = SerialNo
             Me.dv_name = DeviceName
@@ -471,7 +471,7 @@ End Class
             Me.dv_port = PortNo
             Me.dv_tankc = TankCount
             Me.dv_date = LastModifiedDate
-            Me.dv_bz = Buzzar
+            Me.dv_bz = Buzzer
             Me.dv_pctime = TimeSync
             Me.dv_bltime = BackLightTime
             Me.dv_apoff = AutoPowerOff
@@ -619,7 +619,7 @@ End Class
         Public mode_k As Boolean
         Public cal As Boolean
         Public cal_k As Boolean
-        Public aleam As Boolean
+        Public alarm As Boolean
     End Structure
 
     ''' <summary>オプション設定コントロール変更フラグ</summary>

@@ -116,17 +116,17 @@ Partial Public Class MainForm
     End Sub
 
     Sub Form_Initial()
-        Dim screen1 = Screen.PrimaryScreen
-        Dim screen2 = Screen.FromControl(Me)
+        Dim primaryScr = Screen.PrimaryScreen
+        Dim targetScr = Screen.FromControl(Me)
         Dim flag As Boolean
         Dim rightEdge As Integer
         Dim bottomEdge As Integer
 
-        ' screen2 is reused as the loop variable. After a match it holds the saved display. With
+        ' targetScr is reused as the loop variable. After a match it holds the saved display. With
         ' no match it keeps the last entry of AllScreens, and that screen is used for centering
         ' and full-size placement below.
-        For Each screen2 In Screen.AllScreens
-            If screen2.DeviceName = zenneria.AldatiaFSSystem.LastDisplay Then
+        For Each targetScr In Screen.AllScreens
+            If targetScr.DeviceName = zenneria.AldatiaFSSystem.LastDisplay Then
                 flag = True
                 Exit For
             End If
@@ -142,8 +142,8 @@ Partial Public Class MainForm
             Else
                 ' Centers a 1280x768 window in the working area; e.g. 1920x1040 gives X=320,
                 ' Y=136. Only the width and height are used, not the area's X/Y offset.
-                zenneria.AldatiaFSSystem.LastLocation.X = (screen2.WorkingArea.Width - 1280) / 2
-                zenneria.AldatiaFSSystem.LastLocation.Y = (screen2.WorkingArea.Height - 768) / 2
+                zenneria.AldatiaFSSystem.LastLocation.X = (targetScr.WorkingArea.Width - 1280) / 2
+                zenneria.AldatiaFSSystem.LastLocation.Y = (targetScr.WorkingArea.Height - 768) / 2
                 zenneria.AldatiaFSSystem.LastWindowSize = New Size(1280, 768)
             End If
 
@@ -152,8 +152,8 @@ Partial Public Class MainForm
             If zenneria.CheckScreen(New Point(zenneria.AldatiaFSSystem.LastLocation.X + 8, zenneria.AldatiaFSSystem.LastLocation.Y)) Then
                 Me.SetDesktopLocation(zenneria.AldatiaFSSystem.LastLocation.X, zenneria.AldatiaFSSystem.LastLocation.Y)
             Else
-                zenneria.AldatiaFSSystem.LastLocation.X = (screen2.WorkingArea.Width - 1280) / 2
-                zenneria.AldatiaFSSystem.LastLocation.Y = (screen2.WorkingArea.Height - 768) / 2
+                zenneria.AldatiaFSSystem.LastLocation.X = (targetScr.WorkingArea.Width - 1280) / 2
+                zenneria.AldatiaFSSystem.LastLocation.Y = (targetScr.WorkingArea.Height - 768) / 2
             End If
 
             ' Size is applied after placement so the 1280x768 default also takes effect when no
@@ -164,21 +164,21 @@ Partial Public Class MainForm
             ' The full-size mode ignores the saved size. The window is moved 8 pixels left and
             ' made 16 wider and 8 taller than the working area; e.g. a 0,0 1920x1040 area gives
             ' location (-8,0) and size 1936x1048.
-            rightEdge = screen2.WorkingArea.X
-            bottomEdge = screen2.WorkingArea.Y
-            ' The taskbar offset comes from the primary screen even when screen2 is another
+            rightEdge = targetScr.WorkingArea.X
+            bottomEdge = targetScr.WorkingArea.Y
+            ' The taskbar offset comes from the primary screen even when targetScr is another
             ' display; e.g. a 60-pixel difference between Bounds and WorkingArea shifts the edge
             ' by 60.
-            Select Case zenneria.TaskbarPosition(screen1)
+            Select Case zenneria.TaskbarPosition(primaryScr)
                 Case 1
-                    rightEdge -= screen1.Bounds.Width - screen1.WorkingArea.Width
+                    rightEdge -= primaryScr.Bounds.Width - primaryScr.WorkingArea.Width
                 Case 2
-                    bottomEdge -= screen1.Bounds.Height - screen1.WorkingArea.Height
+                    bottomEdge -= primaryScr.Bounds.Height - primaryScr.WorkingArea.Height
             End Select
 
             ' タスクバーの非表示を考慮して、サイズも調整する。
             Me.SetDesktopLocation(rightEdge - 8, bottomEdge)
-            Me.Size = New Size(screen2.WorkingArea.Width + 16, screen2.WorkingArea.Height + 8)
+            Me.Size = New Size(targetScr.WorkingArea.Width + 16, targetScr.WorkingArea.Height + 8)
             zenneria.WindowMode = 2
             Btn_Max.Image = My.Resources.img_nomal
         End If
@@ -200,11 +200,11 @@ Partial Public Class MainForm
         zenneria.CurrentSize = Me.Size
     End Sub
 
-    Private Sub Form1_Resize(sender As Object, e As EventArgs) Handles Me.Resize
+    Private Sub MainForm_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         Form_Repaint()
     End Sub
 
-    Private Sub Form1_ResizeEnd(sender As Object, e As EventArgs) Handles Me.ResizeEnd
+    Private Sub MainForm_ResizeEnd(sender As Object, e As EventArgs) Handles Me.ResizeEnd
         ' In mode 2, a move or resize is undone: the window snaps back to the working area's left
         ' edge minus 8 and to the size captured in ResizeBegin.
         If zenneria.WindowMode = 2 Then
@@ -324,9 +324,9 @@ Partial Public Class MainForm
                 Btnx.DeviceName = resultInfo(i - 1).dv_name
                 ' Here only an empty port counts as not connected.
                 If resultInfo(i - 1).dv_port <> "" Then
-                    Btnx.ConnectionDvice = 2
+                    Btnx.ConnectionDevice = 2
                 Else
-                    Btnx.ConnectionDvice = 0
+                    Btnx.ConnectionDevice = 0
                 End If
 
                 Pn_LLItem.Controls.Add(Btnx)
@@ -387,9 +387,9 @@ Partial Public Class MainForm
                         ' Both an empty port and "NotConnect" count as not connected.
                         ' ConnectedEnable ends True if any device has another port value.
                         If DvPort = "" Or DvPort = "NotConnect" Then
-                            .ConnectionDvice = 0
+                            .ConnectionDevice = 0
                         Else
-                            .ConnectionDvice = 2
+                            .ConnectionDevice = 2
                             zenneria.ConnectedEnable = True
                         End If
 

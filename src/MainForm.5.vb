@@ -211,7 +211,7 @@ Partial Public Class MainForm
     ''------------------------------------------------------------------------''
     ''　MainFormマウスオーバー　クリック時　 ①                              ''
     ''------------------------------------------------------------------------''
-    Private Sub Form1_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) _
+    Private Sub MainForm_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) _
          Handles Me.MouseDown
 
         ' Only the top 24 px strip starts a drag, standing in for a title bar on the borderless
@@ -230,7 +230,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub MainForm1_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) _
+    Private Sub MainForm_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) _
         Handles Me.MouseMove
 
         If WindowMode <> 2 Then
@@ -387,7 +387,7 @@ Partial Public Class MainForm
     '' エクスポートボタン操作                                                ''
     ''------------------------------------------------------------------------''
     Private Sub Tsm_Export_Click(sender As Object, e As EventArgs) Handles Tsm_Export.Click
-        Dim cnt As Integer
+        Dim ExpResult As Integer
         Dim ExpType As String
         ' Every grid row is selected so the export covers all rows the current filter shows.
         DataGridView2.SelectAll()
@@ -399,10 +399,10 @@ Partial Public Class MainForm
                     ' for a contiguous selection.
                     Dim CMin As Long = DataGridView2.SelectedRows(0).Index
                     Dim CMax As Long = CMin + DataGridView2.SelectedRows.Count
-                    cnt = ExportFile(CMin, CMax)
+                    ExpResult = ExportFile(CMin, CMax)
                     ' Only a result of 0 gets the confirmation message. The file type named
                     ' follows ExpProp.ExpType, where 1 means XLSX.
-                    If cnt = 0 Then
+                    If ExpResult = 0 Then
                         If ExpProp.ExpType = 1 Then
                             ExpType = "XLSX"
                         Else
@@ -528,7 +528,7 @@ Partial Public Class MainForm
     Sub RefreshFilter(sender As String)
 
         Dim ds As DataView
-        Dim String1 As String = ""
+        Dim FilterString As String = ""
         Dim CreatedDataTable = DataTable1
         Dim drp As Integer
         ' The all-tanks button and tanks 1-5 exclude each other. Choosing All, or passing sender
@@ -557,23 +557,23 @@ Partial Public Class MainForm
             End If
         End If
         ds = New DataView(CreatedDataTable)
-        String1 = ""
+        FilterString = ""
         If (Pm1_btn_TankA.Checked = True) = False Then
             For drp = 1 To 5
                 If CType(ManagedPanel1.Controls.Item("Pm1_btn_Tank" & CStr(drp)), CheckBox).Checked = True Then
                     ' This builds, e.g., "(MesTank = 1) OR (MesTank = 3) OR ", and the trailing "
                     ' OR " (4 characters) is cut below. An empty filter, with All checked, shows
                     ' every row.
-                    String1 = String1 & "(MesTank = " & CStr(drp) & ") OR "
+                    FilterString = FilterString & "(MesTank = " & CStr(drp) & ") OR "
                 End If
             Next drp
-            If (Len(String1) > 0) Then
-                String1 = String1.Substring(0, Len(String1) - 4)
+            If (Len(FilterString) > 0) Then
+                FilterString = FilterString.Substring(0, Len(FilterString) - 4)
             Else
                 Pm1_btn_TankA.Checked = True
             End If
         End If
-        DGVFilter = String1
+        DGVFilter = FilterString
         ds.RowFilter = DGVFilter
         DataGridView2.DataSource = ds
         DGV_Width()
@@ -583,7 +583,7 @@ Partial Public Class MainForm
     End Sub
     Private Sub Btn_Reload_Click(sender As Object, e As EventArgs) Handles Btn_Reload.Click
         If StandByOk <> -1 Then
-            ManualFalag = True
+            ManualFlag = True
             ' Reload runs on a new foreground thread, which keeps the process alive until
             ' thread_GetWMI returns.
             Dim thRmt As New System.Threading.Thread(AddressOf thread_GetWMI)

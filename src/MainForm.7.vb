@@ -222,11 +222,11 @@ Partial Public Class MainForm
     Public Sub AddDG()
         If IsNothing(DataTable1) Then Exit Sub
         Try
-            Dim D2 = New DataTable
-            Dim D3 As Boolean = True
-            ' Clone copies only the schema, so D2 starts empty with the same columns as
+            Dim filtered = New DataTable
+            Dim keepRow As Boolean = True
+            ' Clone copies only the schema, so filtered starts empty with the same columns as
             ' DataTable0.
-            D2 = DataTable0.Clone()
+            filtered = DataTable0.Clone()
             With DataGridView2
                 .DataSource = Nothing
                 .ReadOnly = True                           '編集可能なときはFalse設定とのセット
@@ -247,27 +247,27 @@ Partial Public Class MainForm
                     If DR2.Item(6) = 1 Then
                         If (Not (DR2.Item(3) = "99999999")) And (Not (DR2.Item(3) = "-99999999")) Then
                             If Not DGV_Alert Then                     '警報表示設定
-                                D3 = False
+                                keepRow = False
                             End If
                         End If
                     End If
                     If (DR2.Item(3) = "99999999") Or (DR2.Item(3) = "-99999999") Then
                         If Not DGV_Error Then                    'エラー表示設定
-                            D3 = False
+                            keepRow = False
                         End If
                     End If
-                    If D3 = True Then
-                        D2.NewRow()
-                        D2.ImportRow(DR2)
+                    If keepRow = True Then
+                        filtered.NewRow()
+                        filtered.ImportRow(DR2)
                     End If
                     ' Reset so that a row dropped by the filter does not also drop the next one.
-                    D3 = True
+                    keepRow = True
                 Next
 
                 ' DataTable1 keeps its own copy, so later changes to the grid's table do not reach
                 ' it.
-                DataTable1 = D2.Copy()
-                DataGridView2.DataSource = D2
+                DataTable1 = filtered.Copy()
+                DataGridView2.DataSource = filtered
 
             End With
         Catch ex As Exception

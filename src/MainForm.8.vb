@@ -432,8 +432,8 @@ Partial Public Class MainForm
 
     Private Sub Pm2_tb_T1Und_Validating(sender As Object, e As CancelEventArgs) Handles Pm2_tb_T1Und.Validating
 
-        ' Validation runs only while aleam is set for tank 1.
-        If CntFlag(0).aleam = True Then
+        ' Validation runs only while alarm is set for tank 1.
+        If CntFlag(0).alarm = True Then
             Try
                 Dim n As String
                 n = AlmInputCheck(sender)           '入力判定
@@ -441,46 +441,46 @@ Partial Public Class MainForm
                 If n = "Err" Then                   '入力値範囲外入力
                     CType(sender, TextBox).Undo()
                     e.Cancel = True
-                    ' Exit Sub skips the reset below, so aleam stays True and the next Validating
+                    ' Exit Sub skips the reset below, so alarm stays True and the next Validating
                     ' checks the text again. Undo restores the previous text, and Cancel keeps
                     ' focus in the box.
                     Exit Sub
                 Else
                     ' The flag is cleared before UnderAlmChange, so any Validating raised while
                     ' UnderAlmChange runs finds it clear and does nothing.
-                    CntFlag(0).aleam = False
+                    CntFlag(0).alarm = False
                     UnderAlmChange(sender, n)
                 End If
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try
-            CntFlag(0).aleam = False
+            CntFlag(0).alarm = False
         End If
 
     End Sub
 
     Private Sub Pm2_tb_T2Und_Validating(sender As Object, e As CancelEventArgs) Handles Pm2_tb_T2Und.Validating
 
-        If CntFlag(1).aleam = True Then
+        If CntFlag(1).alarm = True Then
             Try
                 Dim n As String
                 n = AlmInputCheck(sender)           '入力判定
                 If n = "Err" Then                   '入力値範囲外入力
                     CType(sender, TextBox).Undo()
                     e.Cancel = True
-                    ' Exit Sub skips the reset below, so aleam stays True and the next Validating
+                    ' Exit Sub skips the reset below, so alarm stays True and the next Validating
                     ' checks the text again.
                     Exit Sub
                 Else
                     ' The flag is cleared before UnderAlmChange, so any Validating raised while it
                     ' runs does nothing.
-                    CntFlag(1).aleam = False
+                    CntFlag(1).alarm = False
                     UnderAlmChange(sender, n)
                 End If
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try
-            CntFlag(1).aleam = False
+            CntFlag(1).alarm = False
         End If
 
     End Sub

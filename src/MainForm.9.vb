@@ -12,7 +12,7 @@ Partial Public Class MainForm
 
         ' The check runs only after a key was pressed in this box, so tabbing through it neither
         ' re-checks nor re-saves.
-        If CntFlag(2).aleam = True Then
+        If CntFlag(2).alarm = True Then
 
             Try
                 s = AlmInputCheck(sender)
@@ -24,7 +24,7 @@ Partial Public Class MainForm
                     e.Cancel = True
                     Exit Sub
                 Else
-                    CntFlag(2).aleam = False
+                    CntFlag(2).alarm = False
                     UnderAlmChange(sender, s)
                 End If
 
@@ -33,14 +33,14 @@ Partial Public Class MainForm
             End Try
             ' This is also reached after an exception. e.Cancel is not set then, so focus can move
             ' on.
-            CntFlag(2).aleam = False
+            CntFlag(2).alarm = False
         End If
 
     End Sub
     Private Sub Pm2_tb_T4Und_Validating(sender As Object, e As CancelEventArgs) Handles Pm2_tb_T4Und.Validating
         Dim s As String
 
-        If CntFlag(3).aleam = True Then
+        If CntFlag(3).alarm = True Then
 
             Try
                 s = AlmInputCheck(sender)
@@ -50,20 +50,20 @@ Partial Public Class MainForm
                     e.Cancel = True
                     Exit Sub
                 Else
-                    CntFlag(3).aleam = False
+                    CntFlag(3).alarm = False
                     UnderAlmChange(sender, s)
                 End If
 
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try
-            CntFlag(3).aleam = False
+            CntFlag(3).alarm = False
         End If
 
     End Sub
     Private Sub Pm2_tb_T5Und_Validating(sender As Object, e As CancelEventArgs) Handles Pm2_tb_T5Und.Validating
         Dim s As String
-        If CntFlag(4).aleam = True Then
+        If CntFlag(4).alarm = True Then
 
             Try
                 s = AlmInputCheck(sender)
@@ -73,7 +73,7 @@ Partial Public Class MainForm
                     e.Cancel = True
                     Exit Sub
                 Else
-                    CntFlag(4).aleam = False
+                    CntFlag(4).alarm = False
                     UnderAlmChange(sender, s)
                 End If
 
@@ -81,7 +81,7 @@ Partial Public Class MainForm
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try
-            CntFlag(4).aleam = False
+            CntFlag(4).alarm = False
         End If
     End Sub
     ''' <summary>
@@ -364,7 +364,7 @@ Partial Public Class MainForm
         CntFlag(0).cal_k = True
     End Sub
     Private Sub Pm2_tb_T1Und_KeyDown(sender As Object, e As KeyEventArgs) Handles Pm2_tb_T1Und.KeyDown
-        CntFlag(0).aleam = True
+        CntFlag(0).alarm = True
     End Sub
     '----------------------------------------
     Private Sub Pm2_cmb_T2mode_DropDown(sender As Object, e As EventArgs) Handles Pm2_cmb_T2mode.DropDown
@@ -380,7 +380,7 @@ Partial Public Class MainForm
         CntFlag(1).cal_k = True
     End Sub
     Private Sub Pm2_tb_T2Und_KeyDown(sender As Object, e As KeyEventArgs) Handles Pm2_tb_T2Und.KeyDown
-        CntFlag(1).aleam = True
+        CntFlag(1).alarm = True
     End Sub
     '----------------------------------------
     Private Sub Pm2_cmb_T3mode_DropDown(sender As Object, e As EventArgs) Handles Pm2_cmb_T3mode.DropDown
@@ -396,7 +396,7 @@ Partial Public Class MainForm
         CntFlag(2).cal_k = True
     End Sub
     Private Sub Pm2_tb_T3Und_KeyDown(sender As Object, e As KeyEventArgs) Handles Pm2_tb_T3Und.KeyDown
-        CntFlag(2).aleam = True
+        CntFlag(2).alarm = True
     End Sub
     '----------------------------------------
     Private Sub Pm2_cmb_T4mode_DropDown(sender As Object, e As EventArgs) Handles Pm2_cmb_T4mode.DropDown
@@ -412,7 +412,7 @@ Partial Public Class MainForm
         CntFlag(3).cal_k = True
     End Sub
     Private Sub Pm2_tb_T4Und_KeyDown(sender As Object, e As KeyEventArgs) Handles Pm2_tb_T4Und.KeyDown
-        CntFlag(3).aleam = True
+        CntFlag(3).alarm = True
     End Sub
     '----------------------------------------
     Private Sub Pm2_cmb_T5mode_DropDown(sender As Object, e As EventArgs) Handles Pm2_cmb_T5mode.DropDown
@@ -428,7 +428,7 @@ Partial Public Class MainForm
         CntFlag(4).cal_k = True
     End Sub
     Private Sub Pm2_tb_T5Und_KeyDown(sender As Object, e As KeyEventArgs) Handles Pm2_tb_T5Und.KeyDown
-        CntFlag(4).aleam = True
+        CntFlag(4).alarm = True
     End Sub
     '----------------------------------------
     Private Sub Pm2_cmb_Obz_DropDown(sender As Object, e As EventArgs) Handles Pm2_cmb_Obz.DropDown
@@ -459,7 +459,7 @@ Partial Public Class MainForm
     Private Sub Pm2_cmb_Otank_KeyDown(sender As Object, e As KeyEventArgs) Handles Pm2_cmb_Otank.KeyDown
         OptFlag(3).tb = True
     End Sub
-    Private Sub Pm1_lb_DevName_KeyDown(sender As Object, e As KeyEventArgs) Handles Pm1_tb_DvName.KeyDown
+    Private Sub Pm1_tb_DvName_KeyDown(sender As Object, e As KeyEventArgs) Handles Pm1_tb_DvName.KeyDown
         FLAG_Pm1_tb_DvName = True
 
         ' Escape puts the stored name back (Mono's Undo does not restore a replaced selection).
@@ -468,7 +468,7 @@ Partial Public Class MainForm
             Pm1_tb_DvName.Text = Dev_Info(Array.IndexOf(Dev_Info, OpenDevMFG)).dv_name
         End If
     End Sub
-    Private Sub Pm2_lb_DevName_KeyDown(sender As Object, e As KeyEventArgs) Handles Pm2_tb_DvName.KeyDown
+    Private Sub Pm2_tb_DvName_KeyDown(sender As Object, e As KeyEventArgs) Handles Pm2_tb_DvName.KeyDown
         FLAG_Pm2_tb_DvName = True
 
         If e.KeyData = Keys.Escape Then
@@ -485,7 +485,7 @@ Partial Public Class MainForm
             CntFlag(i).mode_k = False
             CntFlag(i).cal = False
             CntFlag(i).cal_k = False
-            CntFlag(i).aleam = False
+            CntFlag(i).alarm = False
         Next
         For i = 0 To 3
             OptFlag(i).cmb = False

@@ -64,7 +64,7 @@ Public Class ProgressDialog
     ''' <summary>
     ''' Message is copied once here, so it must be set before the form is shown.
     ''' </summary>
-    Private Sub WaitForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ProgressDialog_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         RoundPanel1.Round = pr - 2
         RoundPanel1.Location = New Point(2, 2)
         RoundPanel1.Size = New Size(Me.Width - 4, Me.Height - 4)
@@ -80,7 +80,7 @@ Public Class ProgressDialog
     ''' Shown fires after the first display, so the command runs with the dialog visible; it runs on
     ''' the UI thread and blocks repainting until it returns.
     ''' </summary>
-    Private Sub WaitForm_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
+    Private Sub ProgressDialog_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         Cmd_Select()
     End Sub
 

@@ -98,14 +98,14 @@ Public Class RoundButton
                 Dim y1 As Integer = CInt(lc.Y + r / 2)
                 Dim w0 As Integer = sz.Width
                 Dim w1 As Integer = sz.Width - r
-                Dim w2 As Integer = sz.Height
-                Dim w3 As Integer = sz.Height - r
+                Dim h0 As Integer = sz.Height
+                Dim h1 As Integer = sz.Height - r
 
                 p.LineJoin = Drawing2D.LineJoin.Round
                 'the joint between two lines in a graphics path is rounded.
 
-                g0.DrawRectangle(p, New Rectangle(x0, y0, w0, w2))
-                g0.FillRectangle(br, New Rectangle(x1, y1, w1, w3))
+                g0.DrawRectangle(p, New Rectangle(x0, y0, w0, h0))
+                g0.FillRectangle(br, New Rectangle(x1, y1, w1, h1))
 
                 p.Dispose()
                 br.Dispose()

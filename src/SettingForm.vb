@@ -68,12 +68,12 @@ Public Class SettingForm
             ' PrintDocument.
             tmpPrinter = vPrtDoc.PrinterSettings.PrinterName
         End If
-        ' This raises ICB_PrtName.SelectedIndexChanged, which runs PageSizeReflesh against
+        ' This raises ICB_PrtName.SelectedIndexChanged, which runs PageSizeRefresh against
         ' tmpPaperSize. So tmpPaperSize must already be loaded when this line runs.
         ICB_PrtName.SelectedItem = tmpPrinter
         vHitFlag = False
 
-        ' PageSizeReflesh has just filled the list, so it is emptied before being filled again.
+        ' PageSizeRefresh has just filled the list, so it is emptied before being filled again.
         ICB_Paper.Items.Clear()
         For Each vPaper In vPrtDoc.PrinterSettings.PaperSizes
             ICB_Paper.Items.Add(vPaper.PaperName)
@@ -146,7 +146,7 @@ Public Class SettingForm
 
         tmpPrinter = CStr(ICB_PrtName.SelectedItem)
         vPrtDoc.PrinterSettings.PrinterName = tmpPrinter
-        PageSizeReflesh(tmpPrinter)
+        PageSizeRefresh(tmpPrinter)
     End Sub
 
     Private Sub ICB_Paper_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ICB_Paper.SelectedIndexChanged
@@ -161,7 +161,7 @@ Public Class SettingForm
         End If
     End Sub
 
-    Private Sub PageSizeReflesh(PrtName As String)
+    Private Sub PageSizeRefresh(PrtName As String)
         Dim vPrtDoc As New System.Drawing.Printing.PrintDocument()
         Dim vPaper As PaperSize = Nothing
         Dim vPaperSize As PaperSize = Nothing

@@ -37,7 +37,7 @@ Public Class TankSetForm
     'フォームの変数や関数などを持つ
     Private pr As Integer = 40
 
-    Private Sub RoundForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub TankSetForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         '丸い角をつくるサイズ
         BasePanel.Round = pr - 2
@@ -88,30 +88,30 @@ Public Class TankSetForm
     End Sub
 
     Private Sub cb_All_Click(sender As Object, e As EventArgs) Handles cb_All.Click
-        RefleshCheckBox(sender)
+        RefreshCheckBox(sender)
     End Sub
 
     Private Sub cb_Tank1_Click(sender As Object, e As EventArgs) Handles cb_Tank1.Click
-        RefleshCheckBox(sender)
+        RefreshCheckBox(sender)
     End Sub
 
     Private Sub cb_Tank2_Click(sender As Object, e As EventArgs) Handles cb_Tank2.Click
-        RefleshCheckBox(sender)
+        RefreshCheckBox(sender)
     End Sub
 
     Private Sub cb_Tank3_Click(sender As Object, e As EventArgs) Handles cb_Tank3.Click
-        RefleshCheckBox(sender)
+        RefreshCheckBox(sender)
     End Sub
 
     Private Sub cb_Tank4_Click(sender As Object, e As EventArgs) Handles cb_Tank4.Click
-        RefleshCheckBox(sender)
+        RefreshCheckBox(sender)
     End Sub
 
     Private Sub cb_Tank5_Click(sender As Object, e As EventArgs) Handles cb_Tank5.Click
-        RefleshCheckBox(sender)
+        RefreshCheckBox(sender)
     End Sub
 
-    Private Sub RefleshCheckBox(ByVal sender As Object)
+    Private Sub RefreshCheckBox(ByVal sender As Object)
         ' The boxes draw as buttons, so the checked look comes only from these images and must be
         ' set by hand.
         Dim OnCheck As Bitmap = My.Resources.cbox_check

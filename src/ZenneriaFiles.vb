@@ -90,7 +90,7 @@ Module ZenneriaFiles
                         Case 1 : .SystemDir = ss(1)
                         Case 2
                             If ss(1) = "XLSX" Then
-                                .ExportType = EXP_XML
+                                .ExportType = EXP_XLSX
                             Else
                                 .ExportType = EXP_CSV
                             End If
@@ -383,7 +383,7 @@ Module ZenneriaFiles
                 ' SystemDir is always written as "\SYSTEM" and LastDate as the current time, not
                 ' the values held in AldatiaFSSystem.
                 sw.WriteLine("SystemDir         ,\SYSTEM")
-                If .ExportType = EXP_XML Then
+                If .ExportType = EXP_XLSX Then
                     sw.WriteLine("ExportType        ,XLSX")
                 Else
                     sw.WriteLine("ExportType        ,CSV")
@@ -1028,7 +1028,7 @@ Module ZenneriaFiles
         With AldatiaFSSystem
             .CurrentDir = Environment.CurrentDirectory
             .SystemDir = "\SYSTEM"
-            .ExportType = EXP_XML
+            .ExportType = EXP_XLSX
             .ExportDir = .CurrentDir
             .PrinterName = pd.PrinterSettings.PrinterName
             .PrintSize = "A4"

@@ -12,7 +12,7 @@ Module zenneria
     Public Const WIDTH_MIN As Long = 720
     Public Const HEIGHT_MIN As Long = 480
 
-    Public Const WINDOW_NOMAL As Integer = 0
+    Public Const WINDOW_NORMAL As Integer = 0
     Public Const WINDOW_MINIMUM As Integer = 1
     Public Const WINDOW_MAXIMUM As Integer = 2
 
@@ -192,10 +192,10 @@ Module zenneria
 
     ''' <summary>
     ''' Builds a clockwise rounded-rectangle outline of ControlSize. Each corner arc sits in a
-    ''' Radian by Radian square, so its radius is Radian / 2. Within one figure GraphicsPath joins
+    ''' Diameter by Diameter square, so its radius is Diameter / 2. Within one figure GraphicsPath joins
     ''' the end of each segment to the start of the next. The caller owns the returned path.
     ''' </summary>
-    Public Function ModifierControl(ByVal Radian As Integer, _
+    Public Function ModifierControl(ByVal Diameter As Integer, _
             ByVal ControlSize As Size) As System.Drawing.Drawing2D.GraphicsPath
         Dim Path As New System.Drawing.Drawing2D.GraphicsPath
         Dim ArcRect(4) As Rectangle
@@ -203,21 +203,21 @@ Module zenneria
         Dim x1 As Integer = ControlSize.Width
         Dim y1 As Integer = ControlSize.Height
 
-        ArcRect(0) = New Rectangle(0, 0, Radian, Radian)
+        ArcRect(0) = New Rectangle(0, 0, Diameter, Diameter)
         ' The - 1 keeps the right and bottom arcs inside the last pixel column and row. For 100x40
-        ' with Radian 10 the squares start at (0,0), (89,0), (89,29) and (0,29).
-        ArcRect(1) = New Rectangle(x1 - Radian - 1, 0, Radian, Radian)
-        ArcRect(2) = New Rectangle(x1 - Radian - 1, y1 - Radian - 1, Radian, Radian)
-        ArcRect(3) = New Rectangle(0, y1 - Radian - 1, Radian, Radian)
+        ' with Diameter 10 the squares start at (0,0), (89,0), (89,29) and (0,29).
+        ArcRect(1) = New Rectangle(x1 - Diameter - 1, 0, Diameter, Diameter)
+        ArcRect(2) = New Rectangle(x1 - Diameter - 1, y1 - Diameter - 1, Diameter, Diameter)
+        ArcRect(3) = New Rectangle(0, y1 - Diameter - 1, Diameter, Diameter)
 
-        ArcPoints(0) = New Point(Radian, 0)
-        ArcPoints(1) = New Point(x1 - Radian, 0)
-        ArcPoints(2) = New Point(x1, Radian)
-        ArcPoints(3) = New Point(x1, y1 - Radian)
-        ArcPoints(4) = New Point(x1 - Radian, y1)
-        ArcPoints(5) = New Point(Radian, y1)
-        ArcPoints(6) = New Point(0, y1 - Radian)
-        ArcPoints(7) = New Point(0, Radian)
+        ArcPoints(0) = New Point(Diameter, 0)
+        ArcPoints(1) = New Point(x1 - Diameter, 0)
+        ArcPoints(2) = New Point(x1, Diameter)
+        ArcPoints(3) = New Point(x1, y1 - Diameter)
+        ArcPoints(4) = New Point(x1 - Diameter, y1)
+        ArcPoints(5) = New Point(Diameter, y1)
+        ArcPoints(6) = New Point(0, y1 - Diameter)
+        ArcPoints(7) = New Point(0, Diameter)
 
         Path.AddArc(ArcRect(0), 180, 90)
         Path.AddLine(ArcPoints(0), ArcPoints(1))
@@ -750,7 +750,7 @@ Module zenneria
         End If
     End Function
 
-    Public Const EXP_XML As Integer = 1
+    Public Const EXP_XLSX As Integer = 1
     Public Const EXP_CSV As Integer = 2
 
     Public Const DEF_DA As Boolean = True
@@ -759,7 +759,7 @@ Module zenneria
     Public SDebug1 As String
     Public ComboValue As String
     Public AldatiaFSSystem As FS_SYSTEM
-    Public ManualFalag As Boolean
+    Public ManualFlag As Boolean
     Public CurrentSize As Size
     Public GetDevParm_set_parm As String
     Public CurrentDisplay As Screen

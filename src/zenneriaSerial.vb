@@ -82,35 +82,35 @@ Module zenneriaSerial
     Public Function ComNo(ByVal PortNameStr As String) As Integer 'Port名からPort番号を切り出して返す
 
         Dim CtdPort As String = ""
-        Dim Udi As Integer
+        Dim ComPos As Integer
         Dim Ns As String
 
         Try
 
-            Udi = InStr(PortNameStr, "COM")
+            ComPos = InStr(PortNameStr, "COM")
 
-            If Udi < 1 Then
+            If ComPos < 1 Then
 
                 Return -1
 
             End If
 
-            ' InStr is 1-based and Substring is 0-based, so Udi + 2 is the first character after
-            ' "COM". Up to three digits are read: "USB Serial (COM12)" gives Udi = 13 and returns
+            ' InStr is 1-based and Substring is 0-based, so ComPos + 2 is the first character after
+            ' "COM". Up to three digits are read: "USB Serial (COM12)" gives ComPos = 13 and returns
             ' 12.
-            CtdPort = PortNameStr.Substring(Udi + 2, 1)
+            CtdPort = PortNameStr.Substring(ComPos + 2, 1)
 
-            If PortNameStr.Length > (Udi + 3) Then
+            If PortNameStr.Length > (ComPos + 3) Then
 
-                Ns = PortNameStr.Substring(Udi + 3, 1) '2桁目の文字を取得
+                Ns = PortNameStr.Substring(ComPos + 3, 1) '2桁目の文字を取得
 
                 If IsNumeric(Ns) = True Then
 
                     CtdPort = CtdPort & Ns
 
-                    If PortNameStr.Length > (Udi + 4) Then
+                    If PortNameStr.Length > (ComPos + 4) Then
 
-                        Ns = PortNameStr.Substring(Udi + 4, 1) '3桁目の文字を取得
+                        Ns = PortNameStr.Substring(ComPos + 4, 1) '3桁目の文字を取得
 
                         If IsNumeric(Ns) = True Then
 

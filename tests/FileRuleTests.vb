@@ -38,7 +38,7 @@ Public Class FileRuleTests
         File.WriteAllLines(sysFile, File.ReadAllLines(sysFile).Take(12))
         Assert.Equal(-1, ReadSystem())
         With zenneria.AldatiaFSSystem
-            Assert.Equal({CStr(EXP_XML), Environment.CurrentDirectory, "A4", "{Width=1280, Height=768}", "0"},
+            Assert.Equal({CStr(EXP_XLSX), Environment.CurrentDirectory, "A4", "{Width=1280, Height=768}", "0"},
                          {CStr(.ExportType), .ExportDir, .PrintSize, .LastWindowSize.ToString(), CStr(.LastWindowMode)})
         End With
         Assert.Equal(13, File.ReadAllLines(sysFile).Length)
