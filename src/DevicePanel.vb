@@ -145,7 +145,7 @@ Public Class DevicePanel
         ' with upper bound 2. Load calls this before the first ModeReflect. Until then the entries
         ' are empty colours.
         PanelBorder(ModeDefault) = Color.White
-        PanelBorder(ModeEnable) = Color.FromArgb(0, 114, 202)
+        PanelBorder(ModeEnable) = Color.FromArgb(ALDATIA_DARKBLUE)
         PanelBorder(ModeHover) = Color.FromArgb(91, 113, 145)
     End Sub
 
@@ -392,7 +392,7 @@ Public Class DevicePanel
             If Me.Name = OpenSetting Then
                 Dim SetResult As Integer = CheckConfig()
                 ItemNo = Array.IndexOf(Dev_Info, OpenDevMFG)
-                If SetResult = 0 Then
+                If SetResult = RESULT_OK Then
                     If ConnectedEnable Then
                         Dim CurP As Point = Cursor.Position
                         Dim SetRes As Integer = MainForm.OkNoFormOpen(CurP, "設定が変更されています。" & Chr(13) + Chr(10) &
@@ -419,7 +419,7 @@ Public Class DevicePanel
                         ' write is still seen as a change at the next close.
                         Dev_Cfg_org = DeepClone(Of DEVICE_CONFIG)(Dev_Cfg)
                     End If
-                ElseIf SetResult = 5 Then
+                ElseIf SetResult = RESULT_LOCAL Then
                     Dev_Info(ItemNo).dv_date = Now.ToString("yyyy/MM/dd HH:mm:ss")
                     If WriteConfig() = -1 Then
                         Throw New Exception("FileWriteErr")
@@ -457,7 +457,7 @@ Public Class DevicePanel
                 Dim RC As Integer = ReadConfig(Dtb_MFG.Text)
                 ' ReadConfig returning 3 means the monitor is unregistered. The click stops here
                 ' and the selection is unchanged.
-                If RC = 3 Then
+                If RC = RESULT_NOT_FILE Then
                     MainForm.AttFormOpen(450, 200, "未登録のモニタです。" & Chr(13) + Chr(10) & "モニタを待機状態にして接続し直してください。", True)
                     Exit Sub
                 End If
@@ -472,7 +472,7 @@ Public Class DevicePanel
                     RC = ReadMemoryData(Dtb_MFG.Text)
                     ' ReadMemoryData returning 3 means no data file, and -1 a read error. Any
                     ' other value loads the data.
-                    If RC = 3 Then
+                    If RC = RESULT_NOT_FILE Then
                         MainForm.AttFormOpen(400, 200, "データメモリファイルが有りません。", True)
                         DataTable1.Clear()
                         EnableDevice = Me.Name
@@ -529,7 +529,7 @@ Public Class DevicePanel
 
                         DGVMode = 1
                         RC = ReadMemoryData(Dtb_MFG.Text)
-                        If RC = 3 Then
+                        If RC = RESULT_NOT_FILE Then
                             MainForm.AttFormOpen(300, 200, "データメモリファイルが" & Chr(13) + Chr(10) & "有りません。", True)
                             EnableDevice = Me.Name
                             OpenDevMFG = Dtb_MFG.Text
@@ -753,7 +753,7 @@ Public Class DevicePanel
                     Call MainForm.CBoxInit()
                     MainForm.ConnectView(False)
                 Else
-                    If ReadConfig(MFG_No) = 3 Then
+                    If ReadConfig(MFG_No) = RESULT_NOT_FILE Then
                         MainForm.AttFormOpen(300, 200, "未登録のモニタです。" & Chr(13) + Chr(10) & "設定を登録してください。", True)
                         ImageRotate(False).GetAwaiter()
                         Exit Sub
@@ -791,7 +791,7 @@ Public Class DevicePanel
                 If Me.Name = OpenSetting Then
                     Dim SetResult As Integer = CheckConfig()
                     ItemNo = Array.IndexOf(Dev_Info, OpenDevMFG)
-                    If SetResult = 0 Then
+                    If SetResult = RESULT_OK Then
                         If ConnectedEnable Then
                             Dim CurP As Point = Cursor.Position
                             Dim SetRes As Integer = MainForm.OkNoFormOpen(CurP, "設定が変更されています。" & Chr(13) + Chr(10) &
@@ -819,7 +819,7 @@ Public Class DevicePanel
                             End If
                             Dev_Cfg_org = DeepClone(Of DEVICE_CONFIG)(Dev_Cfg)
                         End If
-                    ElseIf SetResult = 5 Then
+                    ElseIf SetResult = RESULT_LOCAL Then
                         Dev_Cfg.LastUpdate = Now
                         Dev_Info(ItemNo).dv_date = Now
                         If WriteConfig() = -1 Then

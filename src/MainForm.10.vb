@@ -480,12 +480,12 @@ Partial Public Class MainForm
             With MainFormShade
 
                 ' シェードサイズ
-                If zenneria.WindowMode = 0 Then
+                If zenneria.WindowMode = WINDOW_NORMAL Then
                     ' 枠あり
                     .Left = Me.Left + 7
                     .Width = Me.Width - 14
                     .Height = Me.Height - 7
-                ElseIf zenneria.WindowMode = 2 Then
+                ElseIf zenneria.WindowMode = WINDOW_MAXIMUM Then
                     ' フルスクリーン
                     .Left = Me.Left
                     .Width = Me.Width
@@ -559,13 +559,13 @@ Partial Public Class MainForm
             With MainFormShade
 
                 ' シェードサイズ
-                If zenneria.WindowMode = 0 Then
+                If zenneria.WindowMode = WINDOW_NORMAL Then
                     ' 枠あり
                     .Top = Me.Top
                     .Left = Me.Location.X + 7
                     .Width = Me.Width - 14
                     .Height = Me.Height - 7
-                ElseIf zenneria.WindowMode = 2 Then
+                ElseIf zenneria.WindowMode = WINDOW_MAXIMUM Then
                     ' フルスクリーン
                     .Top = Me.Top
                     .Left = Me.Left

@@ -294,7 +294,7 @@ Partial Public Class MainForm
                                         ' Tank numbers arrive zero-based and are stored one-based.
                                         jRdr(1) = CInt(iArray(2)) + 1
                                     Case 3
-                                        If Language = 0 Then
+                                        If Language = LANG_JP Then
                                             jRdr(2) = Dev_Cfg.ModeCfg(iArray(3)).ModeNameJP
                                         Else
                                             jRdr(2) = Dev_Cfg.ModeCfg(iArray(3)).ModeNameEN

@@ -365,7 +365,7 @@ Partial Public Class MainForm
                 ErrorWindow("NotSelect")
             ElseIf Resp = "未接続" Then
                 ErrorWindow("NotConnMon")
-            ElseIf Resp = "OK" And WriteRtn = 6 Then
+            ElseIf Resp = "OK" And WriteRtn = RESULT_NOTHING Then
                 ErrorWindow("NotMemory")
             Else
                 DevIndex = Array.IndexOf(CType(zenneria.Dev_Info, Array), CObj(zenneria.OpenDevMFG))

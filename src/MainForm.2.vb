@@ -19,16 +19,16 @@ Partial Public Class MainForm
     End Sub
 
     Protected Overrides Sub WndProc(ByRef m As Message)
-        ' &H219 is WM_DEVICECHANGE. Each notice starts a new thread_GetWMI thread and returns
+        ' Each WM_DEVICECHANGE notice starts a new thread_GetWMI thread and returns
         ' without calling MyBase.WndProc, so default handling of this message never runs.
-        If m.Msg = &H219 Then
+        If m.Msg = zenneria.WM_DEVICECHANGE Then
             Dim th As New Thread(New ThreadStart(AddressOf thread_GetWMI))
             th.Start()
             Exit Sub
-        ElseIf m.Msg = &H214 Then
+        ElseIf m.Msg = zenneria.WM_SIZING Then
 
 
-            If zenneria.WindowMode = 2 Then
+            If zenneria.WindowMode = zenneria.WINDOW_MAXIMUM Then
 
             End If
 
@@ -69,7 +69,7 @@ Partial Public Class MainForm
 
         DefaultParam()
 
-        zenneria.Language = 0 'Language = JPN
+        zenneria.Language = zenneria.LANG_JP
         zenneria.DefEncode = Encoding.GetEncoding("SHIFT_JIS")
 
         ' A return of -1 means failure; loading continues after the error window.
@@ -134,7 +134,7 @@ Partial Public Class MainForm
 
         zenneria.WindowMode = zenneria.AldatiaFSSystem.LastWindowMode
 
-        If zenneria.WindowMode = 0 Then
+        If zenneria.WindowMode = zenneria.WINDOW_NORMAL Then
             If flag = True Then
 
                 Me.Size = zenneria.AldatiaFSSystem.LastWindowSize
@@ -142,9 +142,9 @@ Partial Public Class MainForm
             Else
                 ' Centers a 1280x768 window in the working area; e.g. 1920x1040 gives X=320,
                 ' Y=136. Only the width and height are used, not the area's X/Y offset.
-                zenneria.AldatiaFSSystem.LastLocation.X = (targetScr.WorkingArea.Width - 1280) / 2
-                zenneria.AldatiaFSSystem.LastLocation.Y = (targetScr.WorkingArea.Height - 768) / 2
-                zenneria.AldatiaFSSystem.LastWindowSize = New Size(1280, 768)
+                zenneria.AldatiaFSSystem.LastLocation.X = (targetScr.WorkingArea.Width - zenneria.WIDTH_DEFAULT) / 2
+                zenneria.AldatiaFSSystem.LastLocation.Y = (targetScr.WorkingArea.Height - zenneria.HEIGHT_DEFAULT) / 2
+                zenneria.AldatiaFSSystem.LastWindowSize = New Size(zenneria.WIDTH_DEFAULT, zenneria.HEIGHT_DEFAULT)
             End If
 
             ' The saved spot is checked 8 pixels right of its corner. If that point fails
@@ -152,8 +152,8 @@ Partial Public Class MainForm
             If zenneria.CheckScreen(New Point(zenneria.AldatiaFSSystem.LastLocation.X + 8, zenneria.AldatiaFSSystem.LastLocation.Y)) Then
                 Me.SetDesktopLocation(zenneria.AldatiaFSSystem.LastLocation.X, zenneria.AldatiaFSSystem.LastLocation.Y)
             Else
-                zenneria.AldatiaFSSystem.LastLocation.X = (targetScr.WorkingArea.Width - 1280) / 2
-                zenneria.AldatiaFSSystem.LastLocation.Y = (targetScr.WorkingArea.Height - 768) / 2
+                zenneria.AldatiaFSSystem.LastLocation.X = (targetScr.WorkingArea.Width - zenneria.WIDTH_DEFAULT) / 2
+                zenneria.AldatiaFSSystem.LastLocation.Y = (targetScr.WorkingArea.Height - zenneria.HEIGHT_DEFAULT) / 2
             End If
 
             ' Size is applied after placement so the 1280x768 default also takes effect when no
@@ -170,16 +170,16 @@ Partial Public Class MainForm
             ' display; e.g. a 60-pixel difference between Bounds and WorkingArea shifts the edge
             ' by 60.
             Select Case zenneria.TaskbarPosition(primaryScr)
-                Case 1
+                Case zenneria.TASKBAR_LEFT
                     rightEdge -= primaryScr.Bounds.Width - primaryScr.WorkingArea.Width
-                Case 2
+                Case zenneria.TASKBAR_TOP
                     bottomEdge -= primaryScr.Bounds.Height - primaryScr.WorkingArea.Height
             End Select
 
             ' タスクバーの非表示を考慮して、サイズも調整する。
             Me.SetDesktopLocation(rightEdge - 8, bottomEdge)
             Me.Size = New Size(targetScr.WorkingArea.Width + 16, targetScr.WorkingArea.Height + 8)
-            zenneria.WindowMode = 2
+            zenneria.WindowMode = zenneria.WINDOW_MAXIMUM
             Btn_Max.Image = My.Resources.img_nomal
         End If
     End Sub
@@ -193,7 +193,7 @@ Partial Public Class MainForm
     End Sub
 
     Sub ColorSet()
-        zenneria.Zenneria_Color.SetIwkColor(Color.FromArgb(&HFFEBF6FC), Color.FromArgb(&HFF00B9FF), Color.FromArgb(&HFF0072CA))
+        zenneria.Zenneria_Color.SetIwkColor(Color.FromArgb(zenneria.ALDATIA_LIGHTBLUE), Color.FromArgb(zenneria.ALDATIA_BLUE), Color.FromArgb(zenneria.ALDATIA_DARKBLUE))
     End Sub
 
     Private Sub MainForm_ResizeBegin(sender As Object, e As EventArgs) Handles Me.ResizeBegin
@@ -207,7 +207,7 @@ Partial Public Class MainForm
     Private Sub MainForm_ResizeEnd(sender As Object, e As EventArgs) Handles Me.ResizeEnd
         ' In mode 2, a move or resize is undone: the window snaps back to the working area's left
         ' edge minus 8 and to the size captured in ResizeBegin.
-        If zenneria.WindowMode = 2 Then
+        If zenneria.WindowMode = zenneria.WINDOW_MAXIMUM Then
             Dim screen = System.Windows.Forms.Screen.FromControl(Me)
             Me.SetDesktopLocation(screen.WorkingArea.X - 8, screen.WorkingArea.Y)
             Me.Size = zenneria.CurrentSize
@@ -252,7 +252,7 @@ Partial Public Class MainForm
                     Pm1_pb_CSV_btn.Visible = True
                     Pm1_pb_Print_btn.Image = My.Resources.btn_Print 'Printボタンイメージセット
 
-                    If zenneria.AldatiaFSSystem.ExportType = 1 Then
+                    If zenneria.AldatiaFSSystem.ExportType = zenneria.EXP_XLSX Then
                         Pm1_pb_CSV_btn.Image = My.Resources.btn_xlsx  'Exportボタンイメージセット
                     Else
                         Pm1_pb_CSV_btn.Image = My.Resources.btn_csv  'Exportボタンイメージセット
@@ -561,7 +561,7 @@ Partial Public Class MainForm
             DataGridView2.Size = New Size(Pm1_pb_Right.Width - 40, Pm1_pb_Right.Height - 125)
 
             ' DGV_Width is skipped when WindowMode is 1.
-            If zenneria.WindowMode <> 1 Then DGV_Width()
+            If zenneria.WindowMode <> zenneria.WINDOW_MINIMUM Then DGV_Width()
 
             Pm1_lb_CLSens.Location = New Point(.Width - 133, .Height - 40)
             Pm1_pb_Print_btn.Location = New Point(.Width / 2 - 160, .Height - 70)

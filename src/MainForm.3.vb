@@ -205,7 +205,7 @@ Partial Public Class MainForm
                         MoNo = Dev_Cfg.TankCfg(i - 1).mMode
                         ' Language 0 shows the Japanese mode name; any other value shows the
                         ' English one.
-                        If Language = 0 Then
+                        If Language = LANG_JP Then
                             CType(pm2cs(2), aldatiaTextBox).Text = Dev_Cfg.ModeCfg(MoNo).ModeNameJP
                         Else
                             CType(pm2cs(2), aldatiaTextBox).Text = Dev_Cfg.ModeCfg(MoNo).ModeNameEN

@@ -122,7 +122,7 @@ Partial Public Class MainForm
             zenneria.AldatiaFSSystem.LastDisplay = currentScr.DeviceName
             ' WindowMode is 0 when normal, 1 while minimized and 2 while maximized. Only normal
             ' bounds are stored, so closing while maximized keeps the size to restore to.
-            If WindowMode = 0 Then
+            If WindowMode = WINDOW_NORMAL Then
                 zenneria.AldatiaFSSystem.LastLocation = Me.DesktopLocation
                 zenneria.AldatiaFSSystem.LastWindowSize = New Size(Me.DesktopBounds.Width, Me.DesktopBounds.Height)
             End If
@@ -155,7 +155,7 @@ Partial Public Class MainForm
         Dim LocationX As Integer
         Dim LocationY As Integer
 
-        If WindowMode = 0 Then
+        If WindowMode = WINDOW_NORMAL Then
 
             ' Normal bounds are saved before maximizing, so the restore branch and SizeChanged can
             ' return to them.
@@ -164,12 +164,12 @@ Partial Public Class MainForm
             LocationX = currentScr.WorkingArea.X
             LocationY = currentScr.WorkingArea.Y
             ' SetDesktopLocation takes desktop coordinates, which start at the primary screen's
-            ' working area. When TaskbarPosition returns 1 or 2, the taskbar thickness (Bounds
+            ' working area. When TaskbarPosition returns TASKBAR_LEFT or TASKBAR_TOP, the taskbar thickness (Bounds
             ' minus WorkingArea) is subtracted so the form lands on the working area's edge.
             Select Case TaskbarPosition(PrimaryScr)
-                Case 1
+                Case TASKBAR_LEFT
                     LocationX = LocationX - (PrimaryScr.Bounds.Width - PrimaryScr.WorkingArea.Width)
-                Case 2
+                Case TASKBAR_TOP
                     LocationY = LocationY - (PrimaryScr.Bounds.Height - PrimaryScr.WorkingArea.Height)
             End Select
             ' The borderless form overshoots the working area by 8 px on the left and right and 8
@@ -177,7 +177,7 @@ Partial Public Class MainForm
             ' - 8.
             Me.SetDesktopLocation(LocationX - 8, LocationY)
             Me.Size = New Size(ScrSize.Width + 16, ScrSize.Height + 8)
-            WindowMode = 2
+            WindowMode = WINDOW_MAXIMUM
             Btn_Max.Image = My.Resources.img_nomal
             Pm2_tb_T1Und.TextVarticalAlign = VerticalAlignment.Center
         Else
@@ -185,12 +185,12 @@ Partial Public Class MainForm
             ' screen, e.g. (320, 136) for a 1920x1040 working area. Only the position is reset;
             ' the saved size is still applied below.
             If CheckScreen(New Point(zenneria.AldatiaFSSystem.LastLocation.X, zenneria.AldatiaFSSystem.LastLocation.Y)) = False Then
-                zenneria.AldatiaFSSystem.LastLocation.X = CInt(((PrimaryScr.WorkingArea.Width - 1280) / 2))
-                zenneria.AldatiaFSSystem.LastLocation.Y = CInt(((PrimaryScr.WorkingArea.Height - 768) / 2))
+                zenneria.AldatiaFSSystem.LastLocation.X = CInt((PrimaryScr.WorkingArea.Width - WIDTH_DEFAULT) / 2)
+                zenneria.AldatiaFSSystem.LastLocation.Y = CInt((PrimaryScr.WorkingArea.Height - HEIGHT_DEFAULT) / 2)
             End If
             Me.SetDesktopLocation(zenneria.AldatiaFSSystem.LastLocation.X, zenneria.AldatiaFSSystem.LastLocation.Y)
             Me.Size = zenneria.AldatiaFSSystem.LastWindowSize
-            WindowMode = 0
+            WindowMode = WINDOW_NORMAL
             Btn_Max.Image = My.Resources.img_max
             Pm2_tb_T1Und.TextVarticalAlign = VerticalAlignment.Center
         End If
@@ -205,7 +205,7 @@ Partial Public Class MainForm
         ' The mode before minimizing is kept so SizeChanged can re-apply it when the window comes
         ' back.
         WindowModeRst = WindowMode
-        WindowMode = 1
+        WindowMode = WINDOW_MINIMUM
 
     End Sub
     ''------------------------------------------------------------------------''
@@ -217,7 +217,7 @@ Partial Public Class MainForm
         ' Only the top 24 px strip starts a drag, standing in for a title bar on the borderless
         ' form. There is no dragging while maximized. An empty MousePoint means no drag.
         MousePoint = Point.Empty
-        If WindowMode <> 2 Then
+        If WindowMode <> WINDOW_MAXIMUM Then
             If (e.X > 0) And (e.X < Me.Width) And
                (e.Y > 0) And (e.Y < 24) Then
                 If (e.Button And MouseButtons.Left) = MouseButtons.Left Then
@@ -233,7 +233,7 @@ Partial Public Class MainForm
     Private Sub MainForm_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) _
         Handles Me.MouseMove
 
-        If WindowMode <> 2 Then
+        If WindowMode <> WINDOW_MAXIMUM Then
             If (e.Button And MouseButtons.Left) = MouseButtons.Left AndAlso Not MousePoint.IsEmpty Then
 
                 ' The form moves by the cursor's offset from the point grabbed in MouseDown, so
@@ -247,7 +247,7 @@ Partial Public Class MainForm
 
     Private Sub MainForm_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
 
-        If (e.Button And MouseButtons.Left) = MouseButtons.Left AndAlso WindowMode <> 2 Then
+        If (e.Button And MouseButtons.Left) = MouseButtons.Left AndAlso WindowMode <> WINDOW_MAXIMUM Then
             ' Bounds are saved after each left-button release, so a later restore or close starts
             ' from where the window was dropped. Maximized bounds are not kept.
             zenneria.AldatiaFSSystem.LastLocation = Me.DesktopLocation
@@ -268,16 +268,16 @@ Partial Public Class MainForm
             ' Double-clicking the top strip resets the size to 1280x768. On a smaller screen it
             ' uses the working area plus the 16/8 px overshoot instead, e.g. a 1366x728 area gives
             ' 1280x736.
-            If currentScr.WorkingArea.Width < 1280 Then
+            If currentScr.WorkingArea.Width < WIDTH_DEFAULT Then
                 zenneria.AldatiaFSSystem.LastWindowSize.Width = currentScr.WorkingArea.Width + 16
             Else
-                zenneria.AldatiaFSSystem.LastWindowSize.Width = 1280
+                zenneria.AldatiaFSSystem.LastWindowSize.Width = WIDTH_DEFAULT
             End If
 
-            If currentScr.WorkingArea.Height < 768 Then
+            If currentScr.WorkingArea.Height < HEIGHT_DEFAULT Then
                 zenneria.AldatiaFSSystem.LastWindowSize.Height = currentScr.WorkingArea.Height + 8
             Else
-                zenneria.AldatiaFSSystem.LastWindowSize.Height = 768
+                zenneria.AldatiaFSSystem.LastWindowSize.Height = HEIGHT_DEFAULT
             End If
 
             Me.Size = zenneria.AldatiaFSSystem.LastWindowSize
@@ -292,21 +292,21 @@ Partial Public Class MainForm
                 LocationX = CInt(currentScr.WorkingArea.X + (currentScr.WorkingArea.Width - Me.Width) / 2)
                 LocationY = CInt(currentScr.WorkingArea.Y + (currentScr.WorkingArea.Height - Me.Height) / 2)
                 Select Case TaskbarPosition(PrimaryScr)
-                    Case 1
+                    Case TASKBAR_LEFT
                         LocationX = LocationX - (PrimaryScr.Bounds.Width - PrimaryScr.WorkingArea.Width)
-                    Case 2
+                    Case TASKBAR_TOP
                         LocationY = LocationY - (PrimaryScr.Bounds.Height - PrimaryScr.WorkingArea.Height)
                 End Select
                 Me.SetDesktopLocation(LocationX, LocationY + 4)
             Else
-                LocationX = CInt(((PrimaryScr.WorkingArea.Width - 1280) / 2) - 8)
-                LocationY = CInt(((PrimaryScr.WorkingArea.Height - 768) / 2))
+                LocationX = CInt(((PrimaryScr.WorkingArea.Width - WIDTH_DEFAULT) / 2) - 8)
+                LocationY = CInt((PrimaryScr.WorkingArea.Height - HEIGHT_DEFAULT) / 2)
                 Me.SetDesktopLocation(LocationX, LocationY)
             End If
 
             ' The reset size counts as normal mode, so a maximized form is marked as restored.
-            If WindowMode = 2 Then
-                WindowMode = 0
+            If WindowMode = WINDOW_MAXIMUM Then
+                WindowMode = WINDOW_NORMAL
                 Btn_Max.Image = My.Resources.img_max
             End If
         End If
@@ -319,20 +319,20 @@ Partial Public Class MainForm
     ''' </summary>
     Private Sub MainForm_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
         If StandByOk <> -1 Then
-            If WindowMode <> 2 Then
+            If WindowMode <> WINDOW_MAXIMUM Then
                 Dim clientScr As Screen = Screen.FromControl(Me)
-                If WindowMode = 1 Then
-                    If WindowModeRst = 0 Then
+                If WindowMode = WINDOW_MINIMUM Then
+                    If WindowModeRst = WINDOW_NORMAL Then
                         Me.SetDesktopLocation(zenneria.AldatiaFSSystem.LastLocation.X, zenneria.AldatiaFSSystem.LastLocation.Y)
                         Me.Size = zenneria.AldatiaFSSystem.LastWindowSize
-                        WindowMode = 0
+                        WindowMode = WINDOW_NORMAL
                         Btn_Max.Image = My.Resources.img_max
                         Pm2_tb_T1Und.TextVarticalAlign = VerticalAlignment.Center
                         Exit Sub
-                    ElseIf WindowModeRst = 2 Then
+                    ElseIf WindowModeRst = WINDOW_MAXIMUM Then
                         Me.SetDesktopLocation(clientScr.WorkingArea.X - 8, clientScr.WorkingArea.Y)
                         Me.Size = New Size(clientScr.WorkingArea.Width + 16, clientScr.WorkingArea.Height + 8)
-                        WindowMode = 2
+                        WindowMode = WINDOW_MAXIMUM
                         Btn_Max.Image = My.Resources.img_nomal
                         Pm2_tb_T1Und.TextVarticalAlign = VerticalAlignment.Center
                     End If
@@ -356,9 +356,9 @@ Partial Public Class MainForm
         ' the primary screen, in normal mode.
         If CheckScreen(Me.Location) = False Then
             Dim PrimaryScr As Screen = Screen.PrimaryScreen
-            Me.SetDesktopLocation(CInt(((PrimaryScr.WorkingArea.Width - 1280) / 2)), CInt(((PrimaryScr.WorkingArea.Height - 768) / 2)))
-            Me.Size = New Size(1280, 768)
-            WindowMode = 0
+            Me.SetDesktopLocation(CInt((PrimaryScr.WorkingArea.Width - WIDTH_DEFAULT) / 2), CInt((PrimaryScr.WorkingArea.Height - HEIGHT_DEFAULT) / 2))
+            Me.Size = New Size(WIDTH_DEFAULT, HEIGHT_DEFAULT)
+            WindowMode = WINDOW_NORMAL
             Btn_Max.Image = My.Resources.img_max
         End If
 
@@ -403,7 +403,7 @@ Partial Public Class MainForm
                     ' Only a result of 0 gets the confirmation message. The file type named
                     ' follows ExpProp.ExpType, where 1 means XLSX.
                     If ExpResult = 0 Then
-                        If ExpProp.ExpType = 1 Then
+                        If ExpProp.ExpType = EXP_XLSX Then
                             ExpType = "XLSX"
                         Else
                             ExpType = "CSV"
@@ -451,7 +451,7 @@ Partial Public Class MainForm
                     If WriteSystem() = -1 Then
                         Throw New Exception("FileWriteErr")
                     End If
-                    If AldatiaFSSystem.ExportType = 1 Then
+                    If AldatiaFSSystem.ExportType = EXP_XLSX Then
                         Pm1_pb_CSV_btn.Image = My.Resources.btn_xlsx
                     Else
                         Pm1_pb_CSV_btn.Image = My.Resources.btn_csv
@@ -607,7 +607,7 @@ Partial Public Class MainForm
         Me.Pm1_pb_CSV_btn.Visible = vc
         If vc Then
             Me.Pm1_pb_Print_btn.Image = My.Resources.btn_Print
-            If AldatiaFSSystem.ExportType = 1 Then
+            If AldatiaFSSystem.ExportType = EXP_XLSX Then
                 Me.Pm1_pb_CSV_btn.Image = My.Resources.btn_xlsx
             Else
                 Me.Pm1_pb_CSV_btn.Image = My.Resources.btn_csv

@@ -5,7 +5,7 @@ Partial Public Class MainForm
 
 #Region "           Main Button Functions"
     Private Sub Pb_CSV_btn_MouseEnter(sender As Object, e As EventArgs) Handles Pm1_pb_CSV_btn.MouseEnter
-        If AldatiaFSSystem.ExportType = 1 Then
+        If AldatiaFSSystem.ExportType = EXP_XLSX Then
             Pm1_pb_CSV_btn.Image = My.Resources.btn_xlsx_sel
         Else
             Pm1_pb_CSV_btn.Image = My.Resources.btn_csv_sel
@@ -13,7 +13,7 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub Pb_CSV_btn_MouseLeave(sender As Object, e As EventArgs) Handles Pm1_pb_CSV_btn.MouseLeave
-        If AldatiaFSSystem.ExportType = 1 Then
+        If AldatiaFSSystem.ExportType = EXP_XLSX Then
             Pm1_pb_CSV_btn.Image = My.Resources.btn_xlsx
         Else
             Pm1_pb_CSV_btn.Image = My.Resources.btn_csv
@@ -21,7 +21,7 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub Pb_CSV_btn_MouseDown(sender As Object, e As MouseEventArgs) Handles Pm1_pb_CSV_btn.MouseDown
-        If AldatiaFSSystem.ExportType = 1 Then
+        If AldatiaFSSystem.ExportType = EXP_XLSX Then
             Pm1_pb_CSV_btn.Image = My.Resources.btn_xlsx_push
         Else
             Pm1_pb_CSV_btn.Image = My.Resources.btn_csv_push
@@ -32,7 +32,7 @@ Partial Public Class MainForm
         Dim strt As Long
         Dim last As Long
 
-        If AldatiaFSSystem.ExportType = 1 Then
+        If AldatiaFSSystem.ExportType = EXP_XLSX Then
             Pm1_pb_CSV_btn.Image = My.Resources.btn_xlsx_sel
         Else
             Pm1_pb_CSV_btn.Image = My.Resources.btn_csv_sel
@@ -59,7 +59,7 @@ Partial Public Class MainForm
                     Dim fmt As String
                     ' ExpProp.ExpType comes from the extension that was actually saved, not from
                     ' ExportType, so the message names the format that was really written.
-                    If ExpProp.ExpType = 1 Then
+                    If ExpProp.ExpType = EXP_XLSX Then
                         fmt = "XLSX"
                     Else
                         fmt = "CSV"
@@ -85,7 +85,7 @@ Partial Public Class MainForm
             Dim extFile As String
             Dim Rtn As Integer = -1
 
-            If AldatiaFSSystem.ExportType = 1 Then
+            If AldatiaFSSystem.ExportType = EXP_XLSX Then
                 ' The default name is a 12-digit local timestamp plus the extension.
                 frfile = Now.ToString("yyMMddHHmmss") & ".xlsx"
             Else
@@ -118,26 +118,26 @@ Partial Public Class MainForm
                     ' written as CSV.
                     Select Case extFile
                         Case "csv"
-                            .ExpType = 2
+                            .ExpType = EXP_CSV
                         Case "xlsx"
-                            .ExpType = 1
+                            .ExpType = EXP_XLSX
                         Case Else
-                            .ExpType = 2
+                            .ExpType = EXP_CSV
                     End Select
                     .StartRow = StartRow
                     .EndRow = EndRow
                 End With
 
-                If ExpProp.ExpType = 2 Then
+                If ExpProp.ExpType = EXP_CSV Then
                     Rtn = ExpCSVFile()
-                ElseIf ExpProp.ExpType = 1 Then
+                ElseIf ExpProp.ExpType = EXP_XLSX Then
                     Rtn = ExpXlsxFile()
                 Else
                     Rtn = -1
                 End If
             Else
-                ' A cancelled dialog returns 4, which the caller treats as "no message".
-                Rtn = 4
+                ' A cancelled dialog returns RESULT_CANCEL, which the caller treats as "no message".
+                Rtn = RESULT_CANCEL
             End If
             rtnNo = Rtn
         Catch ex As Exception
@@ -514,8 +514,7 @@ Partial Public Class MainForm
                 Rx = 240
                 Ry = 320
                 rtsp = New Rectangle(Xx, Yy, Rx, Ry)
-                ' 6 is DialogResult.Yes.
-                If TankSetOpen(rtsp, strBff) = 6 Then
+                If TankSetOpen(rtsp, strBff) = DialogResult.Yes Then
                     If RunMemClear() = -1 Then NG = True
                     ' The port is closed whether or not the operation succeeded.
                     SerialPort1.Close()
@@ -556,7 +555,7 @@ Partial Public Class MainForm
                 Rx = 240
                 Ry = 320
                 rtsp = New Rectangle(Xx, Yy, Rx, Ry)
-                If TankSetOpen(rtsp, strBff) = 6 Then
+                If TankSetOpen(rtsp, strBff) = DialogResult.Yes Then
                     If RunCalInit() = -1 Then NG = True
                     SerialPort1.Close()
                 Else

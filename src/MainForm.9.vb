@@ -188,7 +188,7 @@ Partial Public Class MainForm
                     CType(cmb2, aldatiaComboBox).SelectedValue = Dev_Cfg.TankCfg(i - 1).cMode
                 ElseIf TypeOf cmb1 Is aldatiaTextBox Then
                     md = Dev_Cfg.TankCfg(i - 1).mMode
-                    If Language = 0 Then
+                    If Language = LANG_JP Then
                         s = Dev_Cfg.ModeCfg(md).ModeNameJP
                     Else
                         s = Dev_Cfg.ModeCfg(md).ModeNameEN
@@ -265,7 +265,7 @@ Partial Public Class MainForm
             index = Array.IndexOf(Dev_Info, OpenDevMFG)
             If s <> Dev_Info(index).dv_name Then
                 ' 4 means the user declined, so the stored name is put back and focus kept.
-                If DeviceNameChange(sender) = 4 Then
+                If DeviceNameChange(sender) = RESULT_CANCEL Then
                     CType(sender, TextBox).Text = Dev_Info(index).dv_name
                     e.Cancel = True
                 End If
@@ -284,7 +284,7 @@ Partial Public Class MainForm
             s = CType(sender, TextBox).Text
             index = Array.IndexOf(Dev_Info, OpenDevMFG)
             If s <> Dev_Info(index).dv_name Then
-                If DeviceNameChange(sender) = 4 Then
+                If DeviceNameChange(sender) = RESULT_CANCEL Then
                     CType(sender, TextBox).Text = Dev_Info(index).dv_name
                     e.Cancel = True
                 End If
@@ -308,7 +308,7 @@ Partial Public Class MainForm
             index = Array.IndexOf(Dev_Info, OpenDevMFG)
             'Name Change Form
             If OkNoFormOpen(New Point(Me.Width / 2 - RoundForm.Width / 2, Me.Height / 2 - RoundForm.Height / 2), "モニタ管理名を変更しますか？") = DialogResult.No Then
-                DeviceNameChange = 4
+                DeviceNameChange = RESULT_CANCEL
                 Exit Function
             End If
             '----------------------------------------------

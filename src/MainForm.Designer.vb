@@ -970,7 +970,7 @@ Partial Class MainForm
         Me.Pm2_cmb_Obz.Font = New System.Drawing.Font("Yu Gothic UI", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Pm2_cmb_Obz.FormattingEnabled = True
         Me.Pm2_cmb_Obz.Items.AddRange(New Object() {"ON (ALL)", "ON (PART)", "OFF"})
-        Me.Pm2_cmb_Obz.Location = New System.Drawing.Point(32, WM_ACTIVATEAPP)
+        Me.Pm2_cmb_Obz.Location = New System.Drawing.Point(32, 28)
         Me.Pm2_cmb_Obz.Name = "Pm2_cmb_Obz"
         Me.Pm2_cmb_Obz.Size = New System.Drawing.Size(62, 23)
         Me.Pm2_cmb_Obz.TabIndex = 17
@@ -1084,7 +1084,7 @@ Partial Class MainForm
         Me.Pm2_lb_Obl.Location = New System.Drawing.Point(8, 64)
         Me.Pm2_lb_Obl.Name = "Pm2_lb_Obl"
         Me.Pm2_lb_Obl.Size = New System.Drawing.Size(86, 16)
-        Me.Pm2_lb_Obl.TabIndex = WM_ACTIVATEAPP
+        Me.Pm2_lb_Obl.TabIndex = 28
         Me.Pm2_lb_Obl.Text = "バックライト点灯"
         '
         'Pm2_lb_Otimeon

@@ -28,7 +28,7 @@ Public Class VersionForm
         ' Overrides the designer's panel radius of 14 with one 4 smaller than the form's, e.g. 16
         ' gives 12.
         RoundPanel1.Round = pr - 4
-        Lb_Version.Text = "Version 1.01"
+        Lb_Version.Text = "Version " & VERSION
     End Sub
 
     Private Sub btn_Close_Click(sender As Object, e As EventArgs) Handles btn_Close.Click

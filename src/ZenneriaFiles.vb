@@ -52,9 +52,9 @@ Module ZenneriaFiles
 
                 If er = -1 Then Throw New Exception("読込みエラー")
                 ' The system settings stay loaded; only the device list is cleared.
-                If er = 3 Then
+                If er = RESULT_NOT_FILE Then
                     Dev_Info = Nothing
-                    Return 3
+                    Return RESULT_NOT_FILE
                 End If
             End If
             Return 0
@@ -159,7 +159,7 @@ Module ZenneriaFiles
 
         Try
             If System.IO.File.Exists(SystemDirectory & "\" & FilePRDevices) = False Then
-                Return 3
+                Return RESULT_NOT_FILE
             End If
 
             Dim lines() As String
@@ -234,7 +234,7 @@ Module ZenneriaFiles
         Dim cFile As String = MFG_No & ".config"
 
         If System.IO.File.Exists(SystemDirectory & "\" & cFile) = False Then
-            Return 3
+            Return RESULT_NOT_FILE
         End If
 
         Try
@@ -305,7 +305,7 @@ Module ZenneriaFiles
     Public Function ReadMemoryData(MFG_No As String) As Integer
         Dim f As String = MFG_No & ".memory"
         If System.IO.File.Exists(SystemDirectory & "\" & f) = False Then
-            Return 3
+            Return RESULT_NOT_FILE
         End If
 
         Try
@@ -328,7 +328,7 @@ Module ZenneriaFiles
                 drw(1) = CInt(ss(1))
                 ' Mode names sit in DT_MMName rows 0–9 for Language 0 and in rows 10–19 otherwise,
                 ' so mode 3 with Language 1 reads row 13.
-                If Language = 0 Then
+                If Language = LANG_JP Then
                     drw(2) = DT_MMName.Rows(CInt(ss(2)))("Name")
                 Else
                     drw(2) = DT_MMName.Rows(CInt(ss(2)) + 10)("Name")
@@ -668,7 +668,7 @@ Module ZenneriaFiles
 
         ' An empty table returns 6 without opening the file, so an existing .memory file is
         ' neither truncated nor appended to.
-        If DataTable0.Rows.Count = 0 Then Return 6
+        If DataTable0.Rows.Count = 0 Then Return RESULT_NOTHING
 
         Dim f As String = SystemDirectory & "\" & Dev_Cfg.MFGNo & ".memory"
         ' With FileAppend False the file is truncated; with True the lines go after the existing
@@ -1040,9 +1040,9 @@ Module ZenneriaFiles
             ' Centres a 1280×768 window, so a 1920×1040 working area gives (320, 136).
             .LastLocation = New Point(Screen.PrimaryScreen.WorkingArea.Width / 2 - 640,
                 Screen.PrimaryScreen.WorkingArea.Height / 2 - 384)
-            .LastWindowSize = New Size(1280, 768)
+            .LastWindowSize = New Size(WIDTH_DEFAULT, HEIGHT_DEFAULT)
             .LastDisplay = "\\.\DISPLAY1"
-            .LastWindowMode = 0
+            .LastWindowMode = WINDOW_NORMAL
         End With
         Dim fn As String = SystemDirectory & "\" & FilePRSystem
         If System.IO.File.Exists(fn) Then System.IO.File.Delete(fn)

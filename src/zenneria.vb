@@ -657,10 +657,10 @@ Module zenneria
     Public Function CheckConfig() As Integer
         Dim ChangedCount As Integer
 
-        If IsNothing(Dev_Cfg.DevName) Then Return 4
+        If IsNothing(Dev_Cfg.DevName) Then Return RESULT_CANCEL
 
         Try
-            If IsNothing(Dev_Cfg_org) Then Return 4
+            If IsNothing(Dev_Cfg_org) Then Return RESULT_CANCEL
 
             Dim i As Integer
             For i = 0 To 4
@@ -679,14 +679,14 @@ Module zenneria
             If Dev_Cfg.TimeSync <> Dev_Cfg_org.TimeSync Then OthChangedCount += 1
 
             If ChangedCount > 0 Then
-                Return 0
+                Return RESULT_OK
             ElseIf OthChangedCount > 0 Then
-                Return 5
+                Return RESULT_LOCAL
             Else
-                Return 4
+                Return RESULT_CANCEL
             End If
         Catch ex As Exception
-            Return 4
+            Return RESULT_CANCEL
         End Try
 
     End Function
