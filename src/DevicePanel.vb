@@ -273,7 +273,6 @@ Public Class DevicePanel
         ' the width of Pn_Right.
         Dim DestImg As New Bitmap(Pb_LED.Width, Pb_LED.Height)
         Dim FontsMes As SizeF
-        Dim FontsFmt As Font
         Dim LengthW As Integer
         Dim DType As Graphics
         Try
@@ -281,8 +280,7 @@ Public Class DevicePanel
             With Me
                 LengthW = .Width
                 With Me.Dtb_Name
-                    FontsFmt = .Font
-                    FontsMes = DType.MeasureString(.Text, FontsFmt)
+                    FontsMes = DType.MeasureString(.Text, .Font)
                     .Width = CInt(FontsMes.Width)
                 End With
                 DType.Dispose()
@@ -329,7 +327,6 @@ Public Class DevicePanel
     Private Sub DevicePanel_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
         Dim DestImg As New Bitmap(Pb_LED.Width, Pb_LED.Height)
         Dim FontsMes As SizeF
-        Dim FontsFmt As Font
         Dim LengthW As Integer
         Dim DType As Graphics
         DType = Graphics.FromImage(DestImg)
@@ -346,8 +343,7 @@ Public Class DevicePanel
             End If
 
             With Me.Dtb_Name
-                FontsFmt = .Font
-                FontsMes = DType.MeasureString(.Text, FontsFmt)
+                FontsMes = DType.MeasureString(.Text, .Font)
                 .Width = CInt(FontsMes.Width)
             End With
             DType.Dispose()
@@ -387,7 +383,6 @@ Public Class DevicePanel
     Private Sub CloseSetting()
         Dim ItemNo As Integer
         Try
-            Dim IcoImg As New Bitmap(My.Resources.img_Gear_op)
             DevNameProcess = True
             If Me.Name = OpenSetting Then
                 Dim SetResult As Integer = CheckConfig()
@@ -623,7 +618,6 @@ Public Class DevicePanel
     Public Sub TankParamSet()
         Try
 
-            Dim TankParam(4) As Object
             With MainForm
                 .Pm2_cmb_T1mode.DataSource = DT_MMode
                 .Pm2_cmb_T1mode.DisplayMember = "Name"
@@ -694,7 +688,6 @@ Public Class DevicePanel
     End Sub
 
     Private Async Sub Pb_DevMenu_MouseDown(sender As Object, e As MouseEventArgs) Handles Pb_DevMenu.MouseDown
-        Dim IcoImg As New Bitmap(My.Resources.img_Gear_op)
         Dim MFG_No As String
         Dim ItemNo As Integer = 0
         Try

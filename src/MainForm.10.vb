@@ -11,33 +11,15 @@ Partial Public Class MainForm
                 sender As Object, e As System.Drawing.Printing.PrintPageEventArgs) _
                 Handles PrintDocument1.PrintPage
         Try
-            Dim PrtFlg = PrtEnable
             Dim G As System.Drawing.Graphics = e.Graphics
 
-            Dim BasePen As New Pen(Color.Black, 0.1)
             Dim LinePen As New Pen(Color.Black, 0.1)
-            Dim KekkaPen As New Pen(zenneria.Zenneria_Color.Middle, 0.1)
             Dim sf As New StringFormat()
-
-            '用紙サイズ
-            Dim PrtDoc As Printing.PrintDocument = PrintDocument1
-
-            ' ロゴ
-            Dim ImgData As Image = My.Resources.Prt_Logo
-
-            'ブラシ
-            Dim strongbrush As SolidBrush
-            strongbrush = New SolidBrush(zenneria.Zenneria_Color.Strong)
-            Dim middlebrush As SolidBrush
-            middlebrush = New SolidBrush(zenneria.Zenneria_Color.Middle)
-            Dim lightbrush As SolidBrush
-            lightbrush = New SolidBrush(zenneria.Zenneria_Color.Light)
 
             Dim LemonBrush As New SolidBrush(System.Drawing.Color.LemonChiffon)
             Dim RoseBrush As New SolidBrush(System.Drawing.Color.MistyRose)
 
             Dim YPos As Integer
-            Dim PrtLeft As Integer
 
             ' Font情報
             Dim PrtFont As Font = PrtCurFont
@@ -63,7 +45,6 @@ Partial Public Class MainForm
                         PrtPageCount = 0
                         RowCount = 1
                         e.HasMorePages = False
-                        PrtLeft = PrtRect.Left
                         YPos = PrtHeader + CInt(PrtFont.Height * 0.8)
                         Exit Sub
                     End If
@@ -71,7 +52,6 @@ Partial Public Class MainForm
                     ' ページもカウント
                     PrtPageCount = PrtPageCount + 1
                     RowCount = 1
-                    PrtLeft = PrtRect.Left
                     YPos = PrtHeader + CInt(PrtFont.Height * 0.8)
                     Exit Do
 
@@ -87,7 +67,6 @@ Partial Public Class MainForm
                     PrtPageCount = 0
                     RowCount = 1
                     e.HasMorePages = False
-                    PrtLeft = PrtRect.Left
                     YPos = PrtHeader + CInt(PrtFont.Height * 0.8)
                     Exit Sub
                 End If

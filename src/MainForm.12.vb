@@ -226,7 +226,6 @@ Partial Public Class MainForm
             Dim iFromCount As Integer
             Dim iReadFlg As Boolean
             Dim iCommand As String
-            Dim strUnit As String
             Dim strDP As Integer
             Dim iArray() As String
             Dim iDateTime As String = ""
@@ -506,10 +505,8 @@ Partial Public Class MainForm
         Try
             Dim i As Integer
             Dim jIndex = Array.IndexOf(Dev_Info, OpenDevMFG)
-            Dim iMFG = OpenDevMFG
             If SerialPort1.IsOpen = False Then
-                Dim j As String = Dev_Info(jIndex).dv_port
-                SerialPort1.PortName = j
+                SerialPort1.PortName = Dev_Info(jIndex).dv_port
                 DefaultParam()
                 SerialPort1.Open()
             End If
@@ -568,7 +565,6 @@ Partial Public Class MainForm
 
     Public Function GetMFG() As String
         GetMFG = "Err"
-        Dim jClr As Integer
         Dim jResult() As String
         Try
             Dim outStr As String = Nothing
@@ -604,7 +600,6 @@ Partial Public Class MainForm
 
     Public Function GetBUILD() As String
         GetBUILD = "Err"
-        Dim jClr As Integer
         Dim jResult As String
         Try
             Dim outStr As String = Nothing
@@ -635,7 +630,6 @@ Partial Public Class MainForm
 
     Public Function GetFWV() As String
         GetFWV = "Err"
-        Dim jClr As Integer
         Dim jResult As String
         Try
             Dim outStr As String = Nothing

@@ -96,11 +96,10 @@ Partial Public Class MainForm
 
         Try
             ' For example, SetParam(5, "10") sends "SETP 5 10".
-            Dim cmd$ = "SETP " & PNo & " " & Val & vbCrLf
             Dim rec As String = Nothing
             Threading.Thread.Sleep(500)
             With Me.SerialPort1
-                .WriteLine(cmd)
+                .WriteLine("SETP " & PNo & " " & Val & vbCrLf)
                 'レスポンス読込み
                 Do Until rec IsNot Nothing
                     rec = .ReadLine
@@ -189,9 +188,8 @@ Partial Public Class MainForm
             Dim Resp As String
             Dim TimeParam As String
             'Khi năm ở dạng 2 chữ số: YY	Khi năm ở dạng 4 chữ số: YYYY
-            Dim tm As DateTime = Now
             ' 12 digits with a two-digit year, in local PC time.
-            TimeParam = tm.ToString("yyMMddHHmmss")
+            TimeParam = Now.ToString("yyMMddHHmmss")
             With Me.SerialPort1
                 .WriteLine("SRTC " & TimeParam & vbCrLf)
                 'レスポンス読込み
@@ -243,17 +241,14 @@ Partial Public Class MainForm
     ''' <remarks>SVN CHK2024/09/03 </remarks>
     Function ConnectView(FlashEnable As Boolean)
 
-        Dim ti As Boolean = True
-        Dim C As TimerCallback = AddressOf ConnFlashMethod
-
         Select Case FlashEnable
 
-            Case ti
+            Case True
                 ' The flag stops a second timer from starting while one is already flashing. A timer
                 ' stopped by the flag but still in its last tick is disposed here, so it can't run on.
                 If FLTmFlag = False Then
                     If FlTimer IsNot Nothing Then FlTimer.Dispose()
-                    FlTimer = New System.Threading.Timer(C, Nothing, 0, 1000)
+                    FlTimer = New System.Threading.Timer(AddressOf ConnFlashMethod, Nothing, 0, 1000)
                     FLTmFlag = True
                 End If
 
@@ -349,7 +344,7 @@ Partial Public Class MainForm
                 DGSizeSet()
                 ' IndexOf works through DEVICE_INFO.Equals, which matches dv_id against OpenDevMFG
                 ' as a string.
-                DevIndex = Array.IndexOf(CType(zenneria.Dev_Info, Array), CObj(zenneria.OpenDevMFG))
+                DevIndex = Array.IndexOf(zenneria.Dev_Info, zenneria.OpenDevMFG)
                 Pm1_tb_DvName.Text = zenneria.Dev_Info(DevIndex).dv_name
                 Success = True
             End If
@@ -368,7 +363,7 @@ Partial Public Class MainForm
             ElseIf Resp = "OK" And WriteRtn = RESULT_NOTHING Then
                 ErrorWindow("NotMemory")
             Else
-                DevIndex = Array.IndexOf(CType(zenneria.Dev_Info, Array), CObj(zenneria.OpenDevMFG))
+                DevIndex = Array.IndexOf(zenneria.Dev_Info, zenneria.OpenDevMFG)
                 ' On any other failure the port is cleared, so the device must be connected again.
                 zenneria.Dev_Info(DevIndex).dv_port = ""
                 ErrorWindow(Resp)

@@ -216,7 +216,6 @@ Partial Public Class MainForm
     End Sub
 
     Sub Form_Repaint()
-        Dim r As Rectangle = New Rectangle(20, 20, 200, 200)
         With zenneria.Zenneria_Color
         End With
 
@@ -302,7 +301,6 @@ Partial Public Class MainForm
             Dim resultInfo As New ArrayList
             Dim i As Integer
             Dim Btnx As DevicePanel
-            Dim Btnname As String
             For i = 1 To zenneria.Dev_Item
                 resultInfo.Add(zenneria.Dev_Info(i - 1))
             Next
@@ -318,8 +316,7 @@ Partial Public Class MainForm
                 Btnx.Location = New System.Drawing.Point(1, (i - 1) * 160)
                 ' Names follow "dv_0" & i, e.g. dv_01; ResetDeviceList and PartsSize look panels
                 ' up by the same names.
-                Btnname = "dv_0" & i
-                Btnx.Name = Btnname
+                Btnx.Name = "dv_0" & i
                 Btnx.MFG_No = resultInfo(i - 1).dv_id
                 Btnx.DeviceName = resultInfo(i - 1).dv_name
                 ' Here only an empty port counts as not connected.
@@ -341,8 +338,6 @@ Partial Public Class MainForm
         Dim resultInfo As New ArrayList
         Dim i As Integer
         Dim Btnx As DevicePanel
-        Dim Btnname As String
-        Dim DvId As String
         Dim DvPort As String
         Dim SelectedDv As String = ""
 
@@ -371,11 +366,9 @@ Partial Public Class MainForm
                 For i = 1 To zenneria.Dev_Item
                     Btnx = New DevicePanel
                     Btnx.Location = New Point(1, (i - 1) * 160)
-                    Btnname = "dv_0" & i
                     With Btnx
-                        .Name = Btnname
+                        .Name = "dv_0" & i
                         .MFG_No = resultInfo(i - 1).dv_id
-                        DvId = resultInfo(i - 1).dv_id
                         .DeviceName = resultInfo(i - 1).dv_name
                         .Left = 1
                         ' Gives an 87-pixel pitch (tops 1, 88, 175...). This must match PartsSize
@@ -433,7 +426,6 @@ Partial Public Class MainForm
     Sub PartsSize()
         Dim l As Integer
         Dim i As Integer
-        Dim MAX_Width As Integer
 
         ' Skipped while minimized, when ClientSize is zero and every size below would be negative.
         If Me.WindowState <> FormWindowState.Minimized Then

@@ -343,8 +343,6 @@ Partial Public Class MainForm
 
     Private Sub NoResizing()
         Dim clientScr As Screen = Screen.FromControl(Me)
-        Dim Scrwidth As Integer = clientScr.WorkingArea.Width
-        Dim Scrheight As Integer = clientScr.WorkingArea.Height
         Me.SetDesktopLocation(clientScr.WorkingArea.X - 8, clientScr.WorkingArea.Y)
         Me.Size = zenneria.CurrentSize
         Exit Sub
@@ -437,7 +435,6 @@ Partial Public Class MainForm
     Private Sub Tsm_Config_Click(sender As Object, e As EventArgs) Handles Tsm_Config.Click
         If StandByOk <> -1 Then
             Try
-                Dim msf As MainFormShade = New MainFormShade
                 Dim OwPosX As Integer = CInt(Me.Left + (Me.Width / 2) - (My.Forms.SettingForm.Width / 2))
                 Dim OwPosY As Integer = CInt(Me.Top + (Me.Height / 2) - (My.Forms.SettingForm.Height / 2))
                 ShadeInit()

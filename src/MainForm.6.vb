@@ -1,4 +1,3 @@
-Imports System.Text
 Imports ClosedXML.Excel
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
@@ -150,17 +149,15 @@ Partial Public Class MainForm
         Try
             Dim Fname As String
             Dim strBff As String
-            Dim utf8Ed As Encoding = DefEncode
 
             Fname = ExpProp.Directory & "\" & ExpProp.FileName
-            Using sw As New IO.StreamWriter(Fname, False, utf8Ed)
+            Using sw As New IO.StreamWriter(Fname, False, DefEncode)
                 sw.WriteLine("測定日時,spot,測定モード,残留塩素濃度,水温,下限警報,校正日時")
                 ' adRow counts down from Count-1 to 0 and the loop variable is unused. Rows are
                 ' therefore written in reverse SelectedRows order.
                 Dim adRow As Integer = DataGridView2.SelectedRows.Count - 1
                 For Each row As System.Windows.Forms.DataGridViewRow In DataGridView2.SelectedRows
-                    Dim row_cnt As Integer = adRow
-                    With DataGridView2.SelectedRows(row_cnt)
+                    With DataGridView2.SelectedRows(adRow)
                         strBff &= CDate(.Cells(0).Value).ToString("yyyy/MM/dd HH:mm:ss") & ","
                         strBff &= CInt(.Cells(1).Value) & ","
                         strBff &= CStr(.Cells(2).Value) & ","
@@ -248,9 +245,8 @@ Partial Public Class MainForm
             hd += 1
             Dim adRow As Integer = DataGridView2.SelectedRows.Count - 1
             For Each row As System.Windows.Forms.DataGridViewRow In DataGridView2.SelectedRows
-                Dim row_cnt As Integer = adRow
                 sht.Row(hd).AdjustToContents()
-                With DataGridView2.SelectedRows(row_cnt)
+                With DataGridView2.SelectedRows(adRow)
                     ' Writes a real date value, so Excel can sort and filter it. The parse follows
                     ' the current culture.
                     sht.Cell(hd, 1).Value = DateTime.Parse(CStr(.Cells(0).Value))
@@ -441,7 +437,6 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub DGV2_Err_Change()
-        Dim dtCopy As New DataTable
         Dim dv1 As New DataView
         AddDG()
         dv1 = DataTable1.DefaultView
@@ -462,7 +457,6 @@ Partial Public Class MainForm
     End Sub
 
     Public Sub DGV2_Tgl_Change()
-        Dim dtCopy As New DataTable
         Dim dv1 As New DataView
         AddDG()
         ' RowFilter on DefaultView is shared by every binding to that view, not only this grid.

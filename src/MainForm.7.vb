@@ -3,7 +3,6 @@ Partial Public Class MainForm
 
     Public Sub DGSizeSet()
         Dim DT = New DataTable
-        Dim DV = New DataView
 
         If IsNothing(DataTable1) Then Exit Sub
 
@@ -35,7 +34,6 @@ Partial Public Class MainForm
             .ColumnHeadersDefaultCellStyle.Font = New Font("Yu Gothic UI", 9)
             .ColumnHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
 
-            Dim cw = .Width
 
             ' DataGridView項目設定
             ' 履歴・警報・CSV作成
@@ -309,13 +307,11 @@ Partial Public Class MainForm
             Dim DevIdx As Integer
             Dim CfgFlg As Boolean
             Dim copyRet As Integer
-            Dim TT
 
             copyRet = SpanCopyChange(TankNo)
             If copyRet = 1 Then
 
-                TT = CType(CType(Pm2_pn_RLItem.Controls("pm2_pn_Tank" & TankNo), RoundPanel).Controls("pm2_btn_T" & TankNo & "copy"), Button).PointToScreen(New Point(0, 0))
-                Dim pos As Point = TT
+                Dim pos As Point = CType(CType(Pm2_pn_RLItem.Controls("pm2_pn_Tank" & TankNo), RoundPanel).Controls("pm2_btn_T" & TankNo & "copy"), Button).PointToScreen(New Point(0, 0))
                 ' The confirmation dialog opens to the left of the clicked button. For a button at
                 ' (800, 300) and a RoundForm width of 300, it opens at (480, 280).
                 pos.X = pos.X - RoundForm.Width - 20

@@ -573,9 +573,7 @@ Partial Public Class MainForm
     ''' print table and layout each time.
     ''' </summary>
     Private Sub PrintDocument1_BeginPrint(sender As Object, e As PrintEventArgs) Handles PrintDocument1.BeginPrint
-        Dim strFormat As New StringFormat()
         Dim doc As PrintDocument = PrintDocument1
-        Dim PrtImage As Bitmap = My.Resources.Prt_Logo
         Dim i As Integer
 
         Dim pcoef As Single
@@ -594,7 +592,7 @@ Partial Public Class MainForm
             dr(2) = CStr(Me.DataGridView2.SelectedRows(i).Cells(2).Value)
             ' Thousands separators are stripped from columns 3 and 5.
             dr(3) = Me.DataGridView2.SelectedRows(i).Cells(3).Value.ToString.Replace(",", "").Trim
-            dr(4) = DPParam((CDec(Me.DataGridView2.SelectedRows(i).Cells(4).Value)), 1)
+            dr(4) = DPParam(CDec(Me.DataGridView2.SelectedRows(i).Cells(4).Value), 1)
             dr(5) = Me.DataGridView2.SelectedRows(i).Cells(5).Value.ToString.Replace(",", "").Trim
             dr(6) = CInt(Me.DataGridView2.SelectedRows(i).Cells(6).Value)
             dr(7) = CDate(Me.DataGridView2.SelectedRows(i).Cells(7).Value).ToString("yyyy/MM/dd H:mm:ss")

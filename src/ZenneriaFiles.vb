@@ -136,9 +136,7 @@ Module ZenneriaFiles
 
                         Case 11 : .LastDisplay = ss(1)
                         Case 12
-                            Dim en As Integer
-                            en = ss(1)
-                            .LastWindowMode = en
+                            .LastWindowMode = ss(1)
                     End Select
                 End With
             Next lp
@@ -171,7 +169,6 @@ Module ZenneriaFiles
             ' file gives an empty array.
             If lines.Length Mod 12 <> 0 Then Throw New Exception("モニタインデックスファイルではありません。")
             Dev_Item = lines.Length / 12
-            Dim DP As Integer = Dev_Item
 
             n = 0
 

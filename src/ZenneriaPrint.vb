@@ -90,11 +90,8 @@ Friend Module ZenneriaPrint
         Dim g As Graphics = e.Graphics
         Dim sf As New StringFormat
         Dim imgLogo As Image = My.Resources.Prt_Logo
-        Dim penBlack As New Pen(Color.Black, 0.1)
         Dim penLite As New Pen(Color.Black, 0.1)
-        Dim penMid As New Pen(Zenneria_Color.Middle, 0.1)
         Dim bsLite As Brush = New SolidBrush(Zenneria_Color.Light)
-        Dim bsMid As Brush = New SolidBrush(Zenneria_Color.Middle)
         Dim bsDark As Brush = New SolidBrush(Zenneria_Color.Strong)
         Dim fnt As Font = PrtCurFont
         Dim x, y As Integer
@@ -228,7 +225,7 @@ Friend Module ZenneriaPrint
         LogoPoint.X = CSng(PrtRect.Left + PrtRect.Width / 2 - PrtLogoSize.Width / 2)
         ' X centres the logo across PrtRect. Y puts its bottom edge on the bottom margin, at
         ' SheetSize.Height - PrtMargin.Bottom.
-        LogoPoint.Y = CSng(SheetSize.Height - PrtMargin.Bottom - PrtLogoSize.Height)
+        LogoPoint.Y = SheetSize.Height - PrtMargin.Bottom - PrtLogoSize.Height
         g.DrawImage(imgLogo, LogoPoint.X, LogoPoint.Y, PrtLogoSize.Width, PrtLogoSize.Height)
     End Sub
 

@@ -123,12 +123,7 @@ Public Class aldatiaTextBox
 
         MyBase.OnPaint(e)
 
-        Dim b As New SolidBrush(Me.ForeColor)
-
         TextRenderer.DrawText(e.Graphics, Me.Text, Me.Font, m_VPoint, Me.ForeColor, TextFormatFlags.NoPadding)
-
-
-        b.Dispose()
 
     End Sub
 

@@ -281,7 +281,7 @@ Module zenneria
         ' The bounding box is W cos + H sin by H cos + W sin. For 100x50 at 30 that is 86.6 + 25,
         ' giving 112, and 43.3 + 50, giving 93.
         Dim NewWidth As Integer = _
-            CInt((Image.Width * CDbl((Math.Cos(ToRadian(Degree)))) + hl))
+            CInt(Image.Width * Math.Cos(ToRadian(Degree)) + hl)
         Dim NewHeight As Integer = _
             CInt((Image.Height * Math.Cos(ToRadian(Degree))) + _
             (Image.Width * Math.Sin(ToRadian(Degree))))
@@ -320,11 +320,9 @@ Module zenneria
     ''' Spots above TankVCount keep their old values.
     ''' </summary>
     Public Sub SpanCopyInit(ByVal Connected As Boolean)
-        Dim mMode(,) As String
         Dim i As Integer
         Try
             If Connected Then
-                ReDim mMode(9, 1)
                 For i = 1 To TankVCount
                     SpanCopy(i).mMode = Dev_Cfg.TankCfg(i - 1).mMode
                     SpanCopy(i).CopyEn = 0
